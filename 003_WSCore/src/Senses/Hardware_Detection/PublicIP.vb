@@ -1,0 +1,48 @@
+Imports System.Net
+Imports System.Text
+Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
+
+Namespace Senses.Hardware_Detection
+Public Class PublicIP
+    Inherits Sense
+
+    Public Shared Function GetPublicIpAddress() As String
+        Dim TheIp As String
+        Dim fullUrl As String = "http://whatismyip.com/tools/ip-whois-lookup.asp"
+        ' Matches four dot-separated groups of one to three digits. Only the first match in the
+        ' page is used.
+        Dim myPattern As String = "\d\d?\d?\.\d\d?\d?\.\d\d?\d?\.\d\d?\d?"
+        'to be able to read the text from the URL, you need a webclient
+
+        Dim wc As New System.Net.WebClient
+        Dim MyGetHtml As String = ""
+        Dim enc As New System.Text.UTF8Encoding
+        Try
+
+            MyGetHtml = enc.GetString(wc.DownloadData(fullUrl))
+
+        Catch err As WebException
+            ' A network failure gives an empty string.
+            TheIp = String.Empty
+            Return TheIp
+        End Try
+        Dim r As Regex = New Regex(myPattern)
+        Dim m As Match = r.Match(MyGetHtml)
+
+        Dim a As New IPAddress(0)
+        If m.Success Then
+            a = System.Net.IPAddress.Parse(m.Value)
+        End If
+        TheIp = a.ToString
+        Return TheIp
+
+    End Function
+    Public Overrides Function Tick_InstantValue() As Object
+
+        Return GetPublicIpAddress()
+
+    End Function
+
+End Class
+End Namespace
