@@ -1,0 +1,9 @@
+#!/usr/bin/env bash
+# Builds every part into bin/: the user32 stand-in (native) and the solution.
+set -euo pipefail
+cd "$(dirname "$0")"
+mkdir -p bin
+if [ -f stubs/user32/user32.c ]; then
+  cc -shared -fPIC -O2 -o bin/libuser32.so stubs/user32/user32.c -lX11 -lXss -lXext
+fi
+dotnet build ZennoTra.slnx -nologo -v q

@@ -1,0 +1,10 @@
+#!/usr/bin/env bash
+# Installs the data folder <ApplicationData>/ZennoTra with WSData.mdb made from the schema,
+# and the registry key HKCU\Software\Microsoft\Windows\CurrentVersion\Run in Mono's registry.
+# An existing database is left alone.
+set -euo pipefail
+cd "$(dirname "$0")"
+data="${XDG_CONFIG_HOME:-$HOME/.config}/ZennoTra"
+mkdir -p "$data"
+[ -f "$data/WSData.mdb" ] || sqlite3 "$data/WSData.mdb" < 002_ZennoTraPremium/src/WSData.sql
+mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"

@@ -1,0 +1,8 @@
+#!/usr/bin/env bash
+# Builds, installs a fresh data folder in a temporary place and runs the tests under Xvfb.
+set -euo pipefail
+cd "$(dirname "$0")"
+bash build.sh
+export XDG_CONFIG_HOME="$(mktemp -d)" MONO_IOMAP=all
+bash install.sh
+xvfb-run -a mono "$HOME/.nuget/packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" bin/Tests.dll --noresult "$@"
