@@ -112,6 +112,7 @@ Public Class Think
                             SenseController.Clean()
                             SenseController.StartLongSampling()
                             Protocol.FromApplication.ShutDownSteps = "SCREEN_PLANNED-OK"
+                            Protocol.FromApplication.UserExit = False
                             ' Leaving here means the screen is blanked on the next beat, not this
                             ' one.
                             GoTo endoftime

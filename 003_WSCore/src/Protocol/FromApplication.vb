@@ -67,6 +67,19 @@ Public Class FromApplication
         End Get
     End Property
 
+    ''' <summary>
+    ''' Set when the user cancels a planned sleep; cleared when a new shutdown sequence is planned.
+    ''' </summary>
+    Private Shared _UserExit As Boolean = False
+    Public Shared Property UserExit() As Boolean
+        Set(ByVal value As Boolean)
+            _UserExit = value
+        End Set
+        Get
+            Return _UserExit
+        End Get
+    End Property
+
     Private Shared _postpone As Integer = 0
     Public Shared Property postpone() As Integer
         Set(ByVal value As Integer)

@@ -47,6 +47,7 @@ Namespace Senses
             _senses = Nothing
             _DoneSampling = False
             _NbSenseCurrentlySampling = 0
+            If _tickTimer IsNot Nothing Then _tickTimer.Enabled = False
             _tickTimer = Nothing
         End Sub
 

@@ -1,4 +1,6 @@
 Imports WSCore.Senses
+Imports WSCore.Brain
+Imports System.Data.OleDb
 Namespace Brain.Decision
 ''' <summary>
 ''' This class manages the ethics module to check if we have 
@@ -11,6 +13,12 @@ Public Class Rules
     ''' </summary>
     ''' <returns>False if we have to stop the shutdown</returns>
     Public Shared Function IsShutDownOK() As Boolean
+
+        'Verification des facteurs qui pourraient empecher le shutdown:
+        'Renvoie True si OK, False si pas OK
+
+        'Cas 0: le shutdown etait annule alors qu il etait planifie
+        If Protocol.FromApplication.UserExit Then Return False
 
         Dim updatedatabase As String
         Dim olecmd As OleDb.OleDbCommand

@@ -101,8 +101,8 @@ Namespace Tools.Emails
             Dim y As String
 
             ' Field names match case-insensitively. Unlisted fields, and the listed ones with no
-            ' action, are ignored.
-            Select Case f.ToLower
+            ' action, are ignored. A line read after a body line starts with its line feed, hence Trim.
+            Select Case f.Trim.ToLower
                 Case "from"
                     _author = d
                 Case "to"
