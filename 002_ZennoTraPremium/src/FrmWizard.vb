@@ -411,8 +411,6 @@ Public Class FrmWizard
         Probe1.Init()
 
         XMLStr = Probe1.ToXML
-        ' Both probe paths parse the probe text without its final character.
-        XMLStr = Mid(XMLStr, 1, Len(XMLStr) - 1)
         ' The counters are cleared before either path runs; ProbeV2 sets IsDualcore but never
         ' clears it.
         NDiskDrives = 0
@@ -892,7 +890,6 @@ Public Class FrmWizard
 
 
         XMLStr = Probe1.ToXML
-        XMLStr = Mid(XMLStr, 1, Len(XMLStr) - 1)
 
         ProbeV2(XMLStr)
         Fill_Controls()

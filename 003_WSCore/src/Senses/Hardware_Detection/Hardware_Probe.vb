@@ -329,7 +329,7 @@ Public Class Probe
             ' Must decode with the same UTF-32 encoding the writer used, or the text comes out
             ' garbled.
             Dim enc As New UTF32Encoding()
-            Return enc.GetString(arr).Trim
+            Return enc.GetString(arr).Trim(ChrW(&HFEFF)).Trim
 
         Catch ex As Exception
 
