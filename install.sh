@@ -6,5 +6,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 data="${XDG_CONFIG_HOME:-$HOME/.config}/ZennoTra"
 mkdir -p "$data"
-[ -f "$data/WSData.mdb" ] || sqlite3 "$data/WSData.mdb" < 002_ZennoTraPremium/src/WSData.sql
+if [ ! -f "$data/WSData.mdb" ]; then
+  rm -f "$data/WSData.mdb-wal" "$data/WSData.mdb-shm"   # the journal of a database since removed
+  sqlite3 "$data/WSData.mdb" < 002_ZennoTraPremium/src/WSData.sql
+fi
 mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"

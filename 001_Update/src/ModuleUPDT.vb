@@ -115,7 +115,7 @@ Module ModuleUPDT
             MessageBox.Show("English: To update your system, ZennoTra needs to be run in Administrator Mode." & vbCrLf & "Français: Afin de mettre votre application ZennoTra à jour, Veuillez la relancer en mode Administrateur.")
             Return
         End Try
-        Dim procp As ProcessStartInfo = New ProcessStartInfo(WSWorkDirectory & "\ZennoTra Premium.exe")
+        Dim procp As ProcessStartInfo = New ProcessStartInfo(Path.Combine(WSWorkDirectory, "ZennoTra Premium.exe"))
         procp.Arguments = ""
         Start(procp)
         End
