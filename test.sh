@@ -5,4 +5,9 @@ cd "$(dirname "$0")"
 bash build.sh
 export XDG_CONFIG_HOME="$(mktemp -d)" MONO_IOMAP=all
 bash install.sh
-xvfb-run -a mono "$HOME/.nuget/packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" bin/Tests.dll --noresult "$@"
+log="$XDG_CONFIG_HOME/nunit.log"
+set +e
+xvfb-run -a mono "$HOME/.nuget/packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" bin/Tests.dll --noresult "$@" | tee "$log"
+rc=${PIPESTATUS[0]}
+sed -n 's/^ *Test Count: [0-9]*, Passed: \([0-9]*\), Failed: \([0-9]*\).*/\1 passed, \2 failed/p' "$log"
+exit "$rc"

@@ -1337,9 +1337,6 @@ Module GlobFunc
         System.Windows.Forms.Application.DoEvents()
 
         ProbeAsXml = MyProbe.ToXML
-        ' The last character of ToXML is dropped before parsing. LoadXml throws if what remains is
-        ' not well-formed XML.
-        ProbeAsXml = Mid(ProbeAsXml, 1, Len(ProbeAsXml) - 1)
         myXmlDocument = New XmlDocument()
         myXmlDocument.LoadXml(ProbeAsXml)
 
@@ -2010,6 +2007,14 @@ Module GlobFunc
 
         For Num = 0 To myProcess.Length - 1
 
+            ' Mono reads a process's name on first use and keeps it; a process that ended since
+            ' GetProcesses has none left and is skipped.
+            Try
+                ProcessName = myProcess(Num).ProcessName
+            Catch ex As InvalidOperationException
+                Continue For
+            End Try
+
             ' Lookup is by name only, so several processes with one name share one WSPROCESS row
             ' and id.
             sql = "Select * from WSPROCESS Where PROCESSNAME='" & SafeSQL(myProcess(Num).ProcessName) & "'"
@@ -2223,7 +2228,7 @@ Module GlobFunc
                         NumDeProcP = NumDeProcP + NBPass
                     End While
 
-                    Sql1 = "UPDATE WSPROCESS SET SUMLOAD = " & LastAvg & ", NBMeasures = " & NumDeProcP & ", AVGload = " & (LastAvg / NBPass) & " Where PROCESSNAME='" & SafeSQL(AncActive) & "'"
+                    Sql1 = "UPDATE WSPROCESS SET SUMLOAD = " & LastAvg & ", NBMeasures = " & NumDeProcP & ", AVGload = " & (LastAvg / NumDeProcP) & " Where PROCESSNAME='" & SafeSQL(AncActive) & "'"
 
                     MyCommand1 = MyConnection1.CreateCommand
                     MyCommand1.CommandText = Sql1

@@ -17,12 +17,17 @@ Module MainModule
     Private UserID As String
     Private CommandLine As String
 
-    Private UpdateUrl As String = "http://updates.example/update102/"
+    Private UpdateUrl As String = My.Settings.UpdateUrl
     Private ManifestFile As String = "latest.xml"
     Private UpdatePath As String
     Private DatabaseVersion As String
 
     Public Sub ShutDownWarning()
+        ' Rufus raises this event on its own thread; the window belongs on WSCentral's.
+        If Not myFrmCentral Is Nothing AndAlso myFrmCentral.InvokeRequired Then
+            myFrmCentral.Invoke(New MethodInvoker(AddressOf ShutDownWarning))
+            Exit Sub
+        End If
 
         Dim AllowHibernate As Boolean
         Dim MyConnectionString As OleDbConnection = New OleDbConnection
@@ -314,6 +319,9 @@ Module MainModule
     Public Sub LaunchCentral()
         myFrmSplash.Visible = False
         myFrmCentral = New WSCentral
+        ' Set before the window exists: Mono recreates the window when Load changes it, and under a
+        ' bare X server that recreation never completes.
+        myFrmCentral.ShowInTaskbar = False
         System.Windows.Forms.Application.DoEvents()
         myFrmCentral.ShowDialog()
     End Sub
@@ -480,7 +488,7 @@ Module MainModule
         Try
             Thefiles = Directory.GetFiles(UpdatePath)
             If Thefiles.Length > 0 Then
-                Dim start As ProcessStartInfo = New ProcessStartInfo(WSWorkDirectory & "\Update.exe")
+                Dim start As ProcessStartInfo = New ProcessStartInfo(Path.Combine(WSWorkDirectory, "Update.exe"))
                 start.Arguments = UpdatePath & "|" & WSWorkDirectory
                 Diagnostics.Process.Start(start)
                 End   ' End cancels all processes, shutting down the calling application 

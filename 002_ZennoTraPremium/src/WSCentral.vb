@@ -39,6 +39,7 @@ Partial Public Class WSCentral
 
     Private ThreadRufus As Thread
     Private MyRufusCore As Think
+    Private ActiveSense As New WSCore.Senses.User_Activity.ActiveWindow
 
     ''' <summary>
     ''' ByRef lets the API write tickCount back into the caller's structure.
@@ -52,6 +53,101 @@ Partial Public Class WSCentral
     Public Sub New()
         InitializeComponent()
         AddHandler TMRActivity.Tick, AddressOf TMRActivity_Tick
+    End Sub
+
+    ''' <summary>
+    ''' Every 10 s samples the CPU load of the program the counters follow (AncActive). Once a
+    ''' minute logs the minute (MATRIX 1 active / 0 idle, APP_LOG, WSPROCESS), counts the idle
+    ''' minutes, starts a Rufus beat on its own thread and checks the temperature.
+    ''' </summary>
+    Private Sub TMRActivity_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim TickNow As Date = Now
+        Dim IsActive As Boolean
+
+        ' Halted while the temperature stand-by window is open.
+        If Halted Then Exit Sub
+
+        If BackFromResume Then
+            BackFromResume = False
+            Nicon.ShowBalloonTip(5000, "ZennoTra", RM.GetString("WSCentral_DateSuspend") & " " & DateTimeSuspend, ToolTipIcon.Info)
+        End If
+
+        If Not APPCpuUsage Is Nothing Then
+            For Each Counter As PerformanceCounter In APPCpuUsage
+                ' An instance whose process has ended has no value any more.
+                Try
+                    CPuMeasure = CPuMeasure + Counter.NextValue()
+                Catch ex As Exception
+                End Try
+            Next
+            NBPass = NBPass + 1
+        End If
+
+        If TickNow.ToString("yyyyMMddHHmm") = AncNow.ToString("yyyyMMddHHmm") Then Exit Sub
+        AncNow = TickNow
+
+        ' A clock set back would log minutes before those already in MATRIX.
+        If Not DateOK() Then
+            TMRActivity.Enabled = False
+            MsgBox(RM.GetString("WSCentral_DateModified"), MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+
+        ' Idle time is TickCount minus the tick of the last input; any input in the last minute
+        ' makes the minute active.
+        RActivity.structSize = Marshal.SizeOf(RActivity)
+        GetLastInputInfo(RActivity)
+        firstTick = Environment.TickCount
+        lastTick = RActivity.tickCount
+        IsActive = (CLng(firstTick) - CLng(lastTick)) < 60000
+        ActiveProcess = CStr(ActiveSense.Tick_InstantValue)
+
+        If IsActive Then
+            CPTInactivity = 0
+            ACTIVITY_LOG(TickNow, 1)
+        Else
+            CPTInactivity = CPTInactivity + 1
+            ACTIVITY_LOG(TickNow, 0)
+        End If
+        PROCESS_LOG(ActiveProcess, TickNow, Nicon)
+
+        ' On a change of program the samples go to the previous one, and the counters follow the
+        ' new one. Windows names its instances "name", "name#1"...; Mono "pid/name".
+        If CPU_USAGE(AncActive, ActiveProcess, CPuMeasure, NBPass) Then
+            AncActive = ActiveProcess
+            CPuMeasure = 0
+            NBPass = 0
+            Dim Counters As New List(Of PerformanceCounter)
+            If AncActive <> "" Then
+                For Each Instance As String In New PerformanceCounterCategory("Process").GetInstanceNames()
+                    If Instance = AncActive Or Instance.StartsWith(AncActive & "#") Or Instance.EndsWith("/" & AncActive) Then
+                        Counters.Add(New PerformanceCounter("Process", "% Processor Time", Instance))
+                    End If
+                Next
+            End If
+            APPCpuUsage = Counters.ToArray
+        End If
+
+        MAJ_Compteur()
+
+        ' CallRufus clears RUFUS_Busy when the beat ends.
+        If Not WSCore.Protocol.FromApplication.RUFUS_Busy Then
+            WSCore.Protocol.FromApplication.RUFUS_Busy = True
+            MyRufusCore = New Think(ActiveProcess, IsActive, CPTInactivity, Weekday(TickNow, FirstDayOfWeek.Monday), Hour(TickNow), Minute(TickNow))
+            ThreadRufus = New Thread(AddressOf MyRufusCore.CallRufus)
+            ThreadRufus.IsBackground = True
+            ThreadRufus.Start()
+        End If
+
+        Dim TempAlerts() As Boolean = (New WSCore.Senses.Hardware_Detection.Temperature).TempAlert()
+        If TempAlerts(0) Then
+            Nicon.ShowBalloonTip(5000, "ZennoTra", RM.GetString("WSCentral_AlertTemperature"), ToolTipIcon.Warning)
+        End If
+        If TempAlerts(1) Then
+            Halted = True
+            ShutDownWarning()
+            Halted = False
+        End If
     End Sub
 
 

@@ -1,0 +1,34 @@
+Imports WSCore.Heart
+
+Public Class FrmMySplash
+
+    ''' <summary>
+    ''' The trial line shows only while the program is not registered.
+    ''' </summary>
+    Private Sub FrmMySplash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If IsPremium = False Then
+            LabelTrial.Text = RM.GetString("FrmMySplashFreeTrial") & " " & Beat.TrialDaysLeft() & " " & RM.GetString("FrmMySplashRemaining")
+        Else
+            LabelTrial.Visible = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs the start sequence once the splash is on screen. LaunchCentral returns only when
+    ''' WSCentral closes; closing the splash then ends Application.Run in Main, and the program.
+    ''' </summary>
+    Private Sub FrmMySplash_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Me.Refresh()
+        ' A copy already running keeps the tray; this one stops here.
+        If PrevInstance() Then
+            Me.Close()
+            Exit Sub
+        End If
+        UpdateRufus()
+        Wake_up_Process()
+        check_probe()
+        LaunchCentral()
+        Me.Close()
+    End Sub
+
+End Class
