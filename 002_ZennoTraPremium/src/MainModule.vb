@@ -489,7 +489,7 @@ Module MainModule
             Thefiles = Directory.GetFiles(UpdatePath)
             If Thefiles.Length > 0 Then
                 Dim start As ProcessStartInfo = New ProcessStartInfo(Path.Combine(WSWorkDirectory, "Update.exe"))
-                start.Arguments = UpdatePath & "|" & WSWorkDirectory
+                start.Arguments = """" & UpdatePath & "|" & WSWorkDirectory & """"
                 Diagnostics.Process.Start(start)
                 End   ' End cancels all processes, shutting down the calling application 
             End If
