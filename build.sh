@@ -4,6 +4,6 @@ set -euo pipefail
 cd "$(dirname "$0")"
 mkdir -p bin
 if [ -f stubs/user32/user32.c ]; then
-  cc -shared -fPIC -O2 -o bin/libuser32.so stubs/user32/user32.c -lX11 -lXss -lXext
+  cc -shared -fPIC -O2 -o bin/libuser32.so stubs/user32/user32.c -lX11 -lXss -lXext -lXRes
 fi
 dotnet build ZennoTra.slnx -nologo -v q

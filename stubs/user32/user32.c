@@ -4,6 +4,7 @@
 #include <X11/Xlib.h>
 #include <X11/Xatom.h>
 #include <X11/extensions/scrnsaver.h>
+#include <X11/extensions/XRes.h>
 #include <X11/extensions/dpms.h>
 #include <pthread.h>
 #include <stdint.h>
@@ -92,13 +93,22 @@ void *GetForegroundWindow(void)
 }
 
 /* Gives the process id from _NET_WM_PID of the window, or of the first window under it that has one
-   (the client inside a window manager's frame); returns it as the thread id too, 0 when none. */
+   (the client inside a window manager's frame), else from the X-Resource extension; returns it as the thread id too, 0 when none. */
 static uint32_t window_pid(Display *d, Window w, int depth)
 {
     Window root, parent, *children = NULL; unsigned int n, i; uint32_t pid = (uint32_t)window_property(d, w, "_NET_WM_PID");
     if (!pid && depth < 3 && XQueryTree(d, w, &root, &parent, &children, &n)) {
         for (i = 0; i < n && !pid; i++) pid = window_pid(d, children[i], depth + 1);
         if (children) XFree(children);
+    }
+    if (!pid && !depth) {   /* windows without _NET_WM_PID (Mono's own): the X server names their client */
+        XResClientIdSpec spec = { w, XRES_CLIENT_ID_PID_MASK };
+        long n = 0; XResClientIdValue *ids = NULL;
+        if (XResQueryClientIds(d, 1, &spec, &n, &ids) == Success) {
+            for (i = 0; i < (unsigned int)n; i++)
+                if (XResGetClientIdType(&ids[i]) == XRES_CLIENT_ID_PID) pid = (uint32_t)XResGetClientPid(&ids[i]);
+            XResClientIdsDestroy(n, ids);
+        }
     }
     return pid;
 }

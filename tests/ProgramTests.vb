@@ -1,0 +1,239 @@
+Imports System.Drawing
+Imports System.Linq
+Imports System.Text
+Imports System.Threading
+Imports System.Windows.Forms
+Imports WSCore.Tools
+Imports ZennoTra_Premium
+
+' The program's jobs through its own modules and forms, on a database made by the install step.
+<TestFixture, Apartment(ApartmentState.STA), SetCulture("en-GB")>
+Public Class ProgramTests
+
+    <SetUp>
+    Public Sub SetUp()
+        ' As Main does before any step.
+        RM = New Resources.ResourceManager("ZennoTra_Premium.WSResource", GetType(WSCentral).Assembly)
+        ResetDatabase()
+    End Sub
+
+    ' One hour row of MATRIX or APP_LOG whose first minutes (all 60 unless told) hold value.
+    Private Shared Sub InsertHour(ByVal table As String, ByVal ndate As Long, ByVal ahour As Integer, ByVal value As Long, Optional ByVal minutes As Integer = 60)
+        Dim cols As String = "NDate, Aday, AHour", marks As String = "?, ?, ?"
+        Dim values As New List(Of Object) From {ndate, Weekday(DateConv.NumDATE(ndate), FirstDayOfWeek.Monday), ahour}
+        For m As Integer = 0 To minutes - 1
+            cols &= ", M" & m
+            marks &= ", ?"
+            values.Add(value)
+        Next
+        Sql("INSERT INTO " & table & " (" & cols & ") VALUES (" & marks & ")", values.ToArray())
+    End Sub
+
+    ' Runs act while a timer hands each window that opens meanwhile (dialogs, message boxes, which
+    ' block under Mono) to handle, by default closing it. Returns the windows met.
+    Private Shared Function WithDialogs(ByVal act As Action, Optional ByVal handle As Action(Of Form) = Nothing) As List(Of Form)
+        Dim known As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            known.Add(f)
+        Next
+        Dim met As New List(Of Form)
+        Using t As New Windows.Forms.Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   Dim news As New List(Of Form)
+                                   For Each f As Form In Application.OpenForms
+                                       If Not known.Contains(f) AndAlso Not met.Contains(f) Then news.Add(f)
+                                   Next
+                                   For Each f As Form In news
+                                       met.Add(f)
+                                       If handle Is Nothing Then f.Close() Else handle(f)
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+            t.Stop()
+        End Using
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+        Next
+        Return met
+    End Function
+
+    Private Shared Function Lines(ByVal text As String) As String()
+        Return text.Replace(vbCr, "").TrimEnd(ControlChars.Lf).Split(ControlChars.Lf)
+    End Function
+
+    <Test>
+    Public Sub Start_OnAnInstalledDatabase_ShowsWSCentralWithTheFacts()
+        ' An installed copy past its first run (GUID, the PC's watts), with an active hour on one
+        ' day and an idle hour two days later.
+        Sql("UPDATE CORTEX SET WSGUID = ?, Conso = ?", Guid.NewGuid.ToString, 100)
+        InsertHour("MATRIX", 20240101, 10, 1)
+        InsertHour("MATRIX", 20240103, 10, 0)
+
+        ' Main's steps, then the splash's (the hardware wizard of check_probe left out).
+        Dim version As String = ""
+        Assert.IsTrue(DbReady(version))
+        Assert.AreEqual("1.0.0.0", version)
+        IsPremium = CheckVersion()
+        Assert.IsFalse(IsPremium)
+        myFrmSplash = New FrmMySplash
+        Try
+            UpdateRufus()
+            ' No update server here: the check falls through.
+            Assert.That(myFrmSplash.LabelUpdate.Text, [Is].EqualTo(RM.GetString("Mainmodule_NoConnect")).Or.EqualTo(RM.GetString("Mainmodule_NoUpdate")))
+            Wake_up_Process()
+            Dim facts As String() = Calcul_Facts_Premium(0)
+            ' Wake_up_Process filled the 47 hours between: 49 hours seen, 2 on (1 active, 1 idle).
+            Assert.AreEqual({"49H ", "2H ", "1H ", "1H ", "47H ", "", "0.200 kWh", "0.000 kWh"}, Lines(facts(4)))
+
+            myFrmCentral = New WSCentral With {.ShowInTaskbar = False}
+            WithDialogs(Sub() myFrmCentral.Show())
+            Assert.IsTrue(myFrmCentral.Visible)
+            Assert.AreEqual(Lines(facts(0)), Lines(myFrmCentral.RTFacts.Text))
+            Assert.AreEqual(Lines(facts(4)), Lines(myFrmCentral.RTFactsN.Text))
+            Assert.AreEqual(Lines(facts(7)), Lines(myFrmCentral.RTFacts3N.Text))
+        Finally
+            If myFrmCentral IsNot Nothing Then myFrmCentral.Dispose()
+            myFrmCentral = Nothing
+            myFrmSplash.Dispose()
+            myFrmSplash = Nothing
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub ActivityAndProcessLog_WriteTheCurrentMinute()
+        Dim t As Date = Now
+        t = New Date(t.Year, t.Month, t.Day, t.Hour, t.Minute, 0)
+        Dim other As Date = t.AddMinutes(If(t.Minute = 59, -1, 1))
+        Dim sleeper As Process = Process.Start(New ProcessStartInfo("sleep", "60") With {.UseShellExecute = False})
+        Try
+            Using icon As New NotifyIcon
+                ACTIVITY_LOG(t, 1)
+                ACTIVITY_LOG(other, 0)
+                PROCESS_LOG("sleep", t, icon)
+            End Using
+        Finally
+            sleeper.Kill()
+        End Try
+
+        Dim row As String = " WHERE NDate = ? AND Aday = ? AND AHour = ?"
+        Dim keys As Object() = {DateConv.DATENum(t), Weekday(t, FirstDayOfWeek.Monday), t.Hour}
+        Assert.AreEqual(1L, CLng(Sql("SELECT Count(*) FROM MATRIX" & row, keys)))
+        Assert.AreEqual(1L, CLng(Sql("SELECT M" & t.Minute & " FROM MATRIX" & row, keys)))
+        Assert.AreEqual(0L, CLng(Sql("SELECT M" & other.Minute & " FROM MATRIX" & row, keys)))
+        Dim id As Object = Sql("SELECT IDWSP FROM WSPROCESS WHERE PROCESSNAME = ?", "sleep")
+        Assert.IsNotNull(id)
+        Assert.AreEqual(CLng(id), CLng(Sql("SELECT M" & t.Minute & " FROM APP_LOG" & row, keys)))
+    End Sub
+
+    <Test>
+    Public Sub Facts_OneDay_NeedLearning()
+        Sql("UPDATE CORTEX SET Conso = ?", 100)
+        InsertHour("MATRIX", 20240101, 10, 1)
+        InsertHour("MATRIX", 20240101, 11, 0)
+        Dim facts As String() = Calcul_Facts_Premium(0)
+        Assert.AreEqual(Enumerable.Repeat(RM.GetString("GlobFunc_WSNeedLearn"), 4).ToArray(), facts.Take(4).ToArray())
+        Assert.AreEqual("", facts(4))
+    End Sub
+
+    <Test>
+    Public Sub Facts_SeveralDays_CostAndWaste_WithAndWithoutPolicy()
+        ' 100 W; day price 0.2, night (hours 0 to 6) 0.1. Day 1: an idle hour in program 7; day 2
+        ' an active hour; day 3 an idle night hour.
+        Sql("UPDATE CORTEX SET Conso = ?, EnergyCostEnabled = ?, DayPrice = ?, NightPrice = ?, SwitchDayToNight = ?, SwitchNightToDay = ?", 100, True, 0.2, 0.1, 0, 6)
+        InsertHour("MATRIX", 20240101, 10, 0)
+        InsertHour("APP_LOG", 20240101, 10, 7)
+        InsertHour("MATRIX", 20240102, 10, 1)
+        InsertHour("MATRIX", 20240103, 3, 0)
+
+        ' 120 idle minutes (60 by night), 60 active: 0.3 kWh, 0.2 of them wasted, costing
+        ' 0.1 kWh x 0.1 + 0.2 kWh x 0.2 = 0.05.
+        Dim facts As String() = Calcul_Facts_Premium(0)
+        Assert.AreEqual({"3H ", "3H ", "1H ", "2H ", "0H ", "", "0.300 kWh", "0.000 kWh"}, Lines(facts(4)))
+        Assert.AreEqual("0.050 ", Lines(facts(7))(0))
+        Assert.AreEqual(0.2, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
+
+        ' Program 7 may idle 30 minutes: of its hour, the minutes past the limit are waste (29:
+        ' the first minute of a run is judged before the run's count starts).
+        Sql("INSERT INTO APP_POLICY (IDWSP, Processname, TimeEx) VALUES (?, ?, ?)", 7, "prog", 30)
+        facts = Calcul_Facts_Premium(0)
+        Assert.AreEqual({"3H ", "2H 29mn", "1H ", "1H 29mn"}, Lines(facts(4)).Take(4).ToArray())
+        Assert.AreEqual("0.040 ", Lines(facts(7))(0))
+        Assert.AreEqual(0.1 * 89 / 60, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
+    End Sub
+
+    <Test>
+    Public Sub Policy_AddThroughQuestion_ThenRemove()
+        Sql("INSERT INTO WSPROCESS (PROCESSNAME) VALUES (?)", "notepad")
+        Dim id As Long = CLng(Sql("SELECT IDWSP FROM WSPROCESS WHERE PROCESSNAME = ?", "notepad"))
+        Using policy As New FrmPolicy
+            policy.Show()
+            ' LoadAPP lists the programs with a window title; under Mono few have one. A program
+            ' notepad as it would list it:
+            policy.Lstview.SelectedIndex = policy.Lstview.Items.Add(New GlobVAR.ItemdataST("notepad", "1234 - notepad - notes.txt"))
+            Dim met As List(Of Form) = WithDialogs(Sub() policy.CBTAdd.PerformClick(),
+                                                   Sub(f)
+                                                       Dim q As FrmQuestionType1 = TryCast(f, FrmQuestionType1)
+                                                       If q Is Nothing Then f.Close() : Exit Sub
+                                                       q.NUDTimeEx.Value = 30
+                                                       q.BTOk.PerformClick()
+                                                   End Sub)
+            Assert.AreEqual(1, met.Count)
+            Assert.IsInstanceOf(Of FrmQuestionType1)(met(0))
+            Assert.AreEqual(30L, CLng(Sql("SELECT TimeEx FROM APP_POLICY WHERE Processname = ? AND IDWSP = ?", "notepad", id)))
+            Assert.AreEqual(1, policy.LstPolicy.Items.Count)
+            Assert.AreEqual("notepad - 30 mn", policy.LstPolicy.Items(0).ToString)
+
+            policy.LstPolicy.SelectedIndex = 0
+            policy.CBTRemove.PerformClick()
+            Assert.AreEqual(0L, CLng(Sql("SELECT Count(*) FROM APP_POLICY")))
+            Assert.AreEqual(0, policy.LstPolicy.Items.Count)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub Identity_RefusesEmptySerial_AndAForgedOneLeavesItUnregistered()
+        Using identity As New FrmIdentity
+            identity.Show()
+            Assert.AreEqual(1, WithDialogs(Sub() identity.BTOk.PerformClick()).Count)
+            Assert.IsTrue(identity.Visible)
+            Assert.IsInstanceOf(Of DBNull)(Sql("SELECT Registration FROM CORTEX"))
+
+            ' Well-formed (Base64 written backwards) but not made with this machine's key.
+            identity.TextBoxName.Text = "Tester"
+            identity.TextBoxSerial.Text = StrReverse(Convert.ToBase64String(Encoding.UTF8.GetBytes("Tester" & vbTab & "Premium")))
+            Assert.AreEqual(1, WithDialogs(Sub() identity.BTOk.PerformClick()).Count)
+            Assert.IsFalse(identity.Visible)
+            Assert.AreEqual("Tester", Sql("SELECT Registered FROM CORTEX"))
+            Assert.AreEqual(identity.TextBoxSerial.Text, Sql("SELECT Registration FROM CORTEX"))
+            Assert.IsFalse(CheckVersion())
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub Wastes_DrawsOneBarPerDay()
+        ' Three recent days idle 10, 20 and 30 minutes: three bars of different heights.
+        Sql("UPDATE CORTEX SET Conso = ?", 100)
+        For d As Integer = 1 To 3
+            InsertHour("MATRIX", DateConv.DATENum(Today.AddDays(d - 4)), 10, 0, d * 10)
+        Next
+        Using wastes As New FrmWastes
+            wastes.Show()
+            Dim img As Bitmap = CType(wastes.PictureBox1.Image, Bitmap)
+            Assert.IsNotNull(img)
+            ' A bar is a run of columns whose red part keeps one height.
+            Dim bars As Integer = 0, last As Integer = 0
+            For x As Integer = 0 To img.Width - 1
+                Dim h As Integer = 0
+                For y As Integer = 0 To img.Height - 1
+                    Dim c As Color = img.GetPixel(x, y)
+                    If c.R > 150 AndAlso c.G < 80 AndAlso c.B < 80 Then h += 1
+                Next
+                If h > 0 AndAlso Math.Abs(h - last) > 3 Then bars += 1
+                last = h
+            Next
+            Assert.AreEqual(3, bars)
+        End Using
+    End Sub
+
+End Class
