@@ -68,8 +68,7 @@ Public Class Statistiques
 
         Dim aConnection As New OleDbConnection
         Dim aCommand As OleDbCommand
-        Dim Reader As OleDbDataReader
-        Dim AvgValues(59), StdValues(59) As Double
+        Dim AvgValues(), StdValues() As Double
         Dim Minute As Integer
 
         aConnection.ConnectionString = Memory.Access.ConnectionString
@@ -77,31 +76,8 @@ Public Class Statistiques
 
         ' Quarter 1 is hours 0 to 5, quarter 4 hours 18 to 23.
         For HCounter As Integer = (CorrectionQuarter - 1) * 6 To CorrectionQuarter * 6 - 1
-            aCommand = aConnection.CreateCommand
-            aCommand.CommandText = "SELECT * FROM AVGMATRIX01 WHERE ADAY = ? AND AHOUR = ?"
-            aCommand.Parameters.AddWithValue("ADAY", CorrectionDay)
-            aCommand.Parameters.AddWithValue("AHOUR", HCounter)
-            Reader = aCommand.ExecuteReader
-            While Reader.Read
-                For Minute = 0 To 59
-                    AvgValues(Minute) = CDbl(Reader.Item("M" & Minute))
-                Next
-            End While
-            Reader.Close()
-            aCommand.Dispose()
-
-            aCommand = aConnection.CreateCommand
-            aCommand.CommandText = "SELECT * FROM STDMATRIX01 WHERE ADAY = ? AND AHOUR = ?"
-            aCommand.Parameters.AddWithValue("ADAY", CorrectionDay)
-            aCommand.Parameters.AddWithValue("AHOUR", HCounter)
-            Reader = aCommand.ExecuteReader
-            While Reader.Read
-                For Minute = 0 To 59
-                    StdValues(Minute) = CDbl(Reader.Item("M" & Minute))
-                Next
-            End While
-            Reader.Close()
-            aCommand.Dispose()
+            AvgValues = ReadHour(aConnection, "AVGMATRIX01", HCounter)
+            StdValues = ReadHour(aConnection, "STDMATRIX01", HCounter)
 
             For Minute = 0 To 59
                 ' The more active the minute, the longer the wait before sleep; the more it
@@ -139,6 +115,24 @@ Public Class Statistiques
 
         aConnection.Close()
         Return False
+    End Function
+
+    ' The 60 minutes of weekday CorrectionDay at hour AHour in one of the AVG/STD matrix tables.
+    Private Function ReadHour(ByVal aConnection As OleDbConnection, ByVal Table As String, ByVal AHour As Integer) As Double()
+        Dim Values(59) As Double
+        Dim aCommand As OleDbCommand = aConnection.CreateCommand
+        aCommand.CommandText = "SELECT * FROM " & Table & " WHERE ADAY = ? AND AHOUR = ?"
+        aCommand.Parameters.AddWithValue("ADAY", CorrectionDay)
+        aCommand.Parameters.AddWithValue("AHOUR", AHour)
+        Dim Reader As OleDbDataReader = aCommand.ExecuteReader
+        While Reader.Read
+            For Minute As Integer = 0 To 59
+                Values(Minute) = CDbl(Reader.Item("M" & Minute))
+            Next
+        End While
+        Reader.Close()
+        aCommand.Dispose()
+        Return Values
     End Function
 
 End Class

@@ -57,16 +57,7 @@ Public Class WSComm
         Text.Data = Body
         Mail.Entities.Add(Text)
 
-        ServerAddress = _account.smtpAddress
-        ServerPort = _account.smtpPort
-        ServerUsesSSL = _account.ssl
-        Status = TComStatus.Authorization
-        ClearErrors()
-        ConnectToServer()
-        If Not OK Then
-            CloseConnection()
-            Return False
-        End If
+        If Not Connect(_account.smtpAddress, _account.smtpPort) Then Return False
 
         CallClientCommand("HELO", Environment.MachineName)
         If OK Then
@@ -91,16 +82,7 @@ Public Class WSComm
         Dim Message As String
 
         Emails.Clear()
-        ServerAddress = _account.pop3Address
-        ServerPort = _account.pop3Port
-        ServerUsesSSL = _account.ssl
-        Status = TComStatus.Authorization
-        ClearErrors()
-        ConnectToServer()
-        If Not OK Then
-            CloseConnection()
-            Return
-        End If
+        If Not Connect(_account.pop3Address, _account.pop3Port) Then Return
 
         CallClientCommand("USER", _account.ComFromServer)
         If OK Then CallClientCommand("PASS", _account.ComFromServer)
@@ -128,6 +110,18 @@ Public Class WSComm
         CallClientCommand("QUIT", "")
         CloseConnection()
     End Sub
+
+    ' Opens the session with the server at Address:Port, in the Authorization stage; closes it again on failure.
+    Private Function Connect(ByVal Address As String, ByVal Port As Long) As Boolean
+        ServerAddress = Address
+        ServerPort = Port
+        ServerUsesSSL = _account.ssl
+        Status = TComStatus.Authorization
+        ClearErrors()
+        ConnectToServer()
+        If Not OK Then CloseConnection()
+        Return OK
+    End Function
 
 End Class
 End Namespace
