@@ -21,9 +21,15 @@ Public Class UpdateTests
         Directory.Delete(WorkFolder, True)
     End Sub
 
-    ' Update.exe ends with 0 when it has restarted the program, and with 1 when the copy failed.
+    ' Update.exe ends with 0 when it has restarted the program, and with 1 when the copy failed. It
+    ' runs beside processes that come and go, as on any desktop.
     Private Function RunUpdate() As Integer
-        Return RunProcess("mono", """" & Path.Combine(Root, "bin", "Update.exe") & """ """ & UpdateFolder & "|" & WorkFolder & """")
+        Dim churn As Process = Process.Start(New ProcessStartInfo("bash", "-c ""while true; do sleep 0.02; done""") With {.UseShellExecute = False})
+        Try
+            Return RunProcess("mono", """" & Path.Combine(Root, "bin", "Update.exe") & """ """ & UpdateFolder & "|" & WorkFolder & """")
+        Finally
+            churn.Kill()
+        End Try
     End Function
 
     Private Function ProgramStarted() As Boolean

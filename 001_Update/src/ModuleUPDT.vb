@@ -177,9 +177,13 @@ Module ModuleUPDT
 
         ProcessList = System.Diagnostics.Process.GetProcesses()
         For i = 0 To ProcessList.Length - 1
-            If UCase(ProcessList(i).ProcessName) = UCase(sExeName) Then
-                ProcessList(i).CloseMainWindow()
-            End If
+            ' Mono reads a process's name on first use: a process that ended since GetProcesses is skipped.
+            Try
+                If UCase(ProcessList(i).ProcessName) = UCase(sExeName) Then
+                    ProcessList(i).CloseMainWindow()
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
     End Sub
 End Module

@@ -15,7 +15,8 @@ Public Class FrmMySplash
 
     ''' <summary>
     ''' Runs the start sequence once the splash is on screen. LaunchCentral returns only when
-    ''' WSCentral closes; closing the splash then ends Application.Run in Main, and the program.
+    ''' WSCentral closes (a restart, an invalid licence); the program then ends, as its Exit does.
+    ''' Mono's Application.Exit leaves the window's tray icon undisposed: it goes first.
     ''' </summary>
     Private Sub FrmMySplash_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.Refresh()
@@ -28,7 +29,8 @@ Public Class FrmMySplash
         Wake_up_Process()
         check_probe()
         LaunchCentral()
-        Me.Close()
+        myFrmCentral.Nicon.Dispose()
+        End
     End Sub
 
 End Class

@@ -437,6 +437,10 @@ Partial Public Class WSCentral
             If IsPremium = False Then
                 Me.Close()
                 Application.Exit()
+                ' Exit has disposed this window, which Mono's ShowDialog would go on showing: the
+                ' program ends here, its tray icon first, as Exit does.
+                Nicon.Dispose()
+                End
             End If
         End If
 
@@ -526,6 +530,9 @@ Partial Public Class WSCentral
     ''' user close.
     ''' </summary>
     Private Sub ExitMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click, ExitMenuItem1.Click
+        ' An icon still in the tray at the end is removed by its finalizer, which Mono runs after
+        ' its X connection has gone, and the program dies with an exception.
+        Nicon.Dispose()
         End
     End Sub
     Private Sub DActivityMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DActivityMenuItem.Click, DActivityMenuItem1.Click, PicDActivity.Click
