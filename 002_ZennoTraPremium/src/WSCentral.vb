@@ -458,7 +458,8 @@ Partial Public Class WSCentral
         Me.Show()
         If Me.WindowState = FormWindowState.Minimized Then
             Me.WindowState = FormWindowState.Normal
-            Me.ShowInTaskbar = True
+            ' ShowInTaskbar stays as LaunchCentral set it: changing it on a shown form makes Mono
+            ' re-create the window, which under a window manager never maps and ends the program.
         End If
 
 
@@ -719,7 +720,7 @@ Partial Public Class WSCentral
         Me.Show()
         If Me.WindowState = FormWindowState.Minimized Then
             Me.WindowState = FormWindowState.Normal
-            Me.ShowInTaskbar = True
+            ' ShowInTaskbar stays as it is, as in Nicon_DoubleClick.
         End If
 
 
