@@ -166,7 +166,7 @@ Public Class WSCoreTests
         Assert.AreEqual(1, CInt(Sql("SELECT CorrectionDay FROM AI_PARAM")))
     End Sub
 
-    Private Function FreePort() As Integer
+    Friend Shared Function FreePort() As Integer
         Dim l As New TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
@@ -174,36 +174,43 @@ Public Class WSCoreTests
         Return port
     End Function
 
+    ' Starts a local SMTP server on a free port, keeping each mail in maildir/new, and points the
+    ' active COMM_PARAM row at it.
+    Friend Shared Function StartMailServer(ByVal maildir As String) As Process
+        Dim port As Integer = FreePort()
+        Sql("UPDATE COMM_PARAM SET SMTPADDRESS = '127.0.0.1', SMTPPORT = ?, SSL = false WHERE ACTIVE = true", port)
+        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & port & " -c aiosmtpd.handlers.Mailbox " & maildir) With {.UseShellExecute = False})
+        For i As Integer = 1 To 50
+            Try
+                Using c As New TcpClient("127.0.0.1", port)
+                End Using
+                Return server
+            Catch ex As SocketException
+                Threading.Thread.Sleep(200)
+            End Try
+        Next
+        server.Kill()
+        Assert.Fail("local SMTP server")
+        Return Nothing
+    End Function
+
     <Test>
     Public Sub MailReports_TransmetProbe_DeliversAndClearsSendProbe()
         ResetDatabase()
-        Dim port As Integer = FreePort()
-        Dim maildir As String = Path.Combine(Path.GetTempPath(), "wsmail" & port)
-        Sql("UPDATE COMM_PARAM SET SMTPADDRESS = '127.0.0.1', SMTPPORT = ?, SSL = false WHERE ACTIVE = true", port)
-        Sql("UPDATE CORTEX SET PROBE = ?, SendProbe = true", "<Probe>this machine</Probe>")
+        Dim maildir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        ' A probe of the usual size, its lines ended by LF as the probe makes them here.
+        Dim probe As String = "<Probe>" & String.Concat(Linq.Enumerable.Repeat(vbLf & "<Disk>this machine's disk, 500 GB</Disk>", 30)) & vbLf & "</Probe>"
+        Sql("UPDATE CORTEX SET PROBE = ?, SendProbe = true", probe)
 
-        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & port & " -c aiosmtpd.handlers.Mailbox " & maildir) With {.UseShellExecute = False})
+        Dim server As Process = StartMailServer(maildir)
         Try
-            Dim listening As Boolean = False
-            For i As Integer = 1 To 50
-                Try
-                    Using c As New TcpClient("127.0.0.1", port)
-                    End Using
-                    listening = True
-                    Exit For
-                Catch ex As SocketException
-                    Threading.Thread.Sleep(200)
-                End Try
-            Next
-            Assert.IsTrue(listening, "local SMTP server")
-
             Assert.IsFalse(New Communication.To_Server.MailReports().Transmet_Probe)
             Assert.IsFalse(CBool(Sql("SELECT SendProbe FROM CORTEX")))
             Dim mails As String() = Directory.GetFiles(Path.Combine(maildir, "new"))
             Assert.AreEqual(1, mails.Length)
             Dim mail As String = File.ReadAllText(mails(0))
             StringAssert.Contains("Subject: PROBE*" & SystemFunctions.GetOrCreateGuid & "*", mail)
-            StringAssert.Contains("<Probe>this machine</Probe>", mail)
+            StringAssert.Contains(probe, mail.Replace(vbCr, ""))
             ' Nothing more to send.
             Assert.IsTrue(New Communication.To_Server.MailReports().Transmet_Probe)
         Finally

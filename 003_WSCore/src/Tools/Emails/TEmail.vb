@@ -397,7 +397,8 @@ goToNext:
                 ' A line holding a single dot ends the message in SMTP DATA.
                 headers.Append(vbNewLine & "." & vbNewLine)
             Next
-            Return headers.ToString
+            ' SMTP ends lines with CRLF: AppendLine and the body may end them with LF alone.
+            Return headers.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).ToString
         End Function
 
     End Class
