@@ -3,6 +3,7 @@ Imports System.Linq
 Imports System.Text
 Imports System.Threading
 Imports System.Windows.Forms
+Imports WSCore
 Imports WSCore.Tools
 Imports ZennoTra_Premium
 
@@ -234,6 +235,179 @@ Public Class ProgramTests
             Next
             Assert.AreEqual(3, bars)
         End Using
+    End Sub
+
+    <Test>
+    Public Sub StandBy_TextFollowsTheMode_CancelSetsUserExit_ClosesAtZero()
+        Protocol.FromApplication.UserExit = False
+        Using central As New WSCentral
+            ' File, Hibernate now, then Cancel.
+            Dim hibernate As FrmStandBy = WithDialogs(Sub() central.HybernateMenuItem.PerformClick(), Sub(f) CType(f, FrmStandBy).BTCancel.PerformClick())(0)
+            Assert.AreEqual(RM.GetString("FrmStandBy_Hibernate"), hibernate.LabelMessage.Text)
+            Assert.IsTrue(Protocol.FromApplication.UserExit)
+        End Using
+        ' Sleep now (its default mode), the countdown sped up: at zero the window closes itself.
+        Protocol.FromApplication.UserExit = False
+        Using sleep As New FrmStandBy
+            sleep.Show()
+            Assert.AreEqual(RM.GetString("FrmStandBy_Sleep"), sleep.LabelMessage.Text)
+            sleep.TMRCount.Interval = 1
+            Dim deadline As Date = Now.AddSeconds(10)
+            Do While sleep.Visible AndAlso Now < deadline
+                Application.DoEvents()
+            Loop
+            Assert.IsFalse(sleep.Visible)
+            Assert.AreEqual("0", sleep.LabelCount.Text)
+            Assert.IsFalse(Protocol.FromApplication.UserExit)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub DayActivity_ColoursEachMinute()
+        ' 9h off (-1), 10h idle (0), 11h in use (1) on one day; on the next day 11h has no row.
+        InsertHour("MATRIX", 20240101, 9, -1)
+        InsertHour("MATRIX", 20240101, 10, 0)
+        InsertHour("MATRIX", 20240101, 11, 1)
+        Using day As New FrmDactivity
+            day.Show()
+            day.DTPick.Value = #1/1/2024#
+            Dim colour = Function(h As Integer) day.DataGridView1.Rows(h).Cells(30).Style.BackColor
+            Assert.AreEqual({Color.Red, Color.Orange, Color.LightGreen, Color.Red}, {colour(9), colour(10), colour(11), colour(12)})
+            day.DTPick.Value = #1/2/2024#
+            Assert.AreEqual(Color.Red, colour(11))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub UsualActivity_ColoursAroundTheThresholds()
+        ' Wednesday 14h: a value on each side of each threshold.
+        Sql("UPDATE AVGMATRIX11 SET M0 = ?, M1 = ?, M2 = ?, M3 = ?, M4 = ? WHERE ADAY = 3 AND AHOUR = 14", -0.75, -0.6, -0.5, 0, 0.25)
+        Using usual As New FrmGActivity
+            usual.Show()
+            usual.CBDay.SelectedIndex = 2
+            Dim cells = usual.DataGridView1.Rows(14).Cells
+            Assert.AreEqual({Color.Red, Color.Orange, Color.Yellow, Color.YellowGreen, Color.LightGreen}, Enumerable.Range(0, 5).Select(Function(m) cells(m).Style.BackColor).ToArray())
+        End Using
+    End Sub
+
+    ' The named columns of the first row of table, as text.
+    Private Shared Function Row(ByVal table As String, ParamArray cols() As String) As String
+        Return String.Join(" ", cols.Select(Function(c) CStr(Sql("SELECT " & c & " FROM " & table))))
+    End Function
+
+    <Test>
+    Public Sub Wizard_SaveAndClose_WritesProbeAndConsumption()
+        Using wizard As New FrmWizard
+            wizard.Show()
+            ' The probe runs on the first tick.
+            Do While wizard.Timer1.Enabled
+                Application.DoEvents()
+            Loop
+            ' A laptop (20 W) with two 17" screens (2 x 80 W) and one more disk (10 W).
+            wizard.RB4.Checked = True
+            For Each c As CheckBox In {wizard.CHK2, wizard.CHK3, wizard.CHK4, wizard.CHK5, wizard.CHK6}
+                c.Checked = False
+            Next
+            wizard.CHK1.Checked = True
+            wizard.ND1.Value = 2
+            wizard.NDHD.Value = 1
+            wizard.NDGC.Value = 0
+            wizard.CheckBoxPRICENOTSET.Checked = True
+            wizard.NUDDayPrice.Value = 0.15D
+            wizard.NUDNightPrice.Value = 0.08D
+            wizard.NUDDayToNight.Value = 22
+            wizard.NUDNightToDay.Value = 6
+            wizard.CBTClose.PerformClick()
+        End Using
+        Dim probe As New Senses.Hardware_Detection.Probe
+        probe.Init()
+        Assert.AreEqual(probe.Processors.Length & " 4 True 2 1 0", Row("PBWIZARD", "NProcessors", "RB", "CHK1", "ND1", "NDHD", "NDGC"))
+        Assert.AreEqual("190 160 True 0.15 0.08 22 6", Row("CORTEX", "Conso", "ConsoEcran", "EnergyCostEnabled", "DayPrice", "NightPrice", "SwitchDayToNight", "SwitchNightToDay"))
+    End Sub
+
+    <Test>
+    Public Sub Options_OK_WritesAIParam()
+        Using options As New FrmOptions
+            options.Show()
+            options.MacTrackBar1.Value = 5
+            options.CHKBroadband.Checked = False
+            options.CBBroadband.SelectedItem = "200"
+            options.CBCPU.SelectedItem = "25"
+            options.CHKDisks.Checked = False
+            options.CBDisks.SelectedItem = "1000"
+            options.CHKShutDown.Checked = True
+            options.RBHybernate.Checked = True
+            options.CHKBattery.Checked = True
+            options.CBTClose.PerformClick()
+        End Using
+        Assert.AreEqual("250 False 200 True 25 False 1000 True True True", Row("AI_PARAM", "Agressivite", "Detect_Broadband", "Min_Broadband", "Detect_CPU", "Min_CPU", "Detect_Disks", "Min_Disks", "Allow_ShutDown", "Allow_Hybernate", "Allow_Battery"))
+    End Sub
+
+    <Test>
+    Public Sub Temperature_Save_WritesAlertAndSleep()
+        Using temp As New FrmTemp
+            temp.Show()
+            temp.ChkAlert.Checked = True
+            temp.NUDAlert.Value = 70
+            temp.ChkSleep.Checked = True
+            temp.NUDSleep.Value = 85
+            temp.BTSave.PerformClick()
+        End Using
+        Assert.AreEqual("True 70 True 85", Row("CORTEX", "AlertTemp", "DegreeAlert", "SleepTemp", "DegreeSleep"))
+    End Sub
+
+    <Test>
+    Public Sub ProcessWatch_ListsThisProcess()
+        Dim own As Process = Process.GetCurrentProcess()
+        Using watch As New FrmProcessWatch
+            watch.Show()
+            Dim mine = watch.LVProcess.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(1).Text = CStr(own.Id))
+            Assert.AreEqual({Process.GetProcessById(own.Id).ProcessName}, mine.Select(Function(i) i.Text).ToArray())
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ThinkWindow_RunsABeat_ShowsProcessAndSteps()
+        ' Input this minute: the beat sees activity and cancels the sequence under way.
+        Protocol.FromApplication.ShutDownSteps = "SCREEN-OK"
+        Using think As New FrmTESTS
+            think.Show()
+            Assert.AreEqual(0, RunProcess("xdotool", "mousemove_relative 1 1"))
+            think.BTThink.PerformClick()
+            Protocol.FromApplication.ShutDownSteps = ""
+            Protocol.FromApplication.postpone = 0
+            ' Its own window has the focus.
+            Assert.That(Lines(think.TXTResult.Text), Has.Member("Active process: " & Process.GetCurrentProcess().ProcessName).And.Member("ShutDownSteps: USER-CANCEL"))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub About_ShowsProgramAndDatabaseVersions()
+        Sql("UPDATE WSVERSION SET WSVERSIONINFO = ?", "1.2.3.4")
+        Using about As New WSAbout
+            about.Show()
+            Assert.AreEqual("Version " & FileVersionInfo.GetVersionInfo(GetType(WSAbout).Assembly.Location).ProductVersion, about.LabelVersion.Text)
+            Assert.AreEqual("Database 1.2.3.4", about.LabelDatabase.Text)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub Autostart_AnsweredYes_RunKeyHoldsTheProgram()
+        ' Mono keeps this registry under HOME: only in the temporary one that test.sh gives the run.
+        Assume.That(Path.GetDirectoryName(DataFolder()), [Is].EqualTo(Environment.GetFolderPath(Environment.SpecialFolder.Personal)))
+        Dim yes As Action(Of Form) = Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "Yes").PerformClick()
+        Assert.AreEqual(1, WithDialogs(Sub() Check_Registry(), yes).Count)
+        Using run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            Assert.AreEqual(WSWorkDirectory & "\ZennoTra Premium.exe", run.GetValue("ZennoTra"))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub DateOK_FalseWhenMatrixHoldsALaterDate()
+        InsertHour("MATRIX", DateConv.DATENum(Today), 0, 1)
+        Assert.IsTrue(DateOK())
+        InsertHour("MATRIX", DateConv.DATENum(Today.AddDays(1)), 0, 1)
+        Assert.IsFalse(DateOK())
     End Sub
 
 End Class

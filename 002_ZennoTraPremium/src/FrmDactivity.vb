@@ -13,7 +13,9 @@ Public Class FrmDactivity
             Column.FlatStyle = FlatStyle.Flat
             Column.Name = "C" & ColCount
             Column.Width = 12
-            Column.CellTemplate.Style.BackColor = Color.Red
+            ' On the column, not its cell template: under Mono the cells cloned from a template share
+            ' its one style, so painting one cell would paint the whole column.
+            Column.DefaultCellStyle.BackColor = Color.Red
             DataGridView1.Columns.Add(Column)
         Next
         DataGridView1.Rows.Add(24)

@@ -17,7 +17,8 @@ Public Class FrmGActivity
             ColCollection.FlatStyle = FlatStyle.Flat
             ColCollection.Name = "C" & i
             ColCollection.Width() = 12
-            ColCollection.CellTemplate.Style.BackColor() = Color.Red
+            ' On the column, not its cell template, as in FrmDactivity (Mono shares a template's style).
+            ColCollection.DefaultCellStyle.BackColor() = Color.Red
             Me.DataGridView1.Columns.Add(ColCollection)
         Next
         'Add the hour rows
