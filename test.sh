@@ -10,7 +10,7 @@ export HOME="$XDG_CONFIG_HOME"
 bash install.sh
 log="$XDG_CONFIG_HOME/nunit.log"
 set +e
-xvfb-run -a mono "$nunit" bin/Tests.dll --noresult "$@" | tee "$log"
+xvfb-run -a mono "$nunit" bin/Tests.dll --inprocess --noresult "$@" | tee "$log"
 rc=${PIPESTATUS[0]}
 sed -n 's/^ *Test Count: [0-9]*, Passed: \([0-9]*\), Failed: \([0-9]*\).*/\1 passed, \2 failed/p' "$log"
 exit "$rc"
