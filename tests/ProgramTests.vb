@@ -212,6 +212,37 @@ Public Class ProgramTests
     End Sub
 
     <Test>
+    Public Sub Feedback_RefusesEmptyFields_SendsNameMessageAndProbe()
+        Sql("UPDATE CORTEX SET PROBE = ?", WSCoreTests.LongProbe)
+        Dim maildir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim server As Process = WSCoreTests.StartMailServer(maildir)
+        Try
+            Using feedback As New FrmFeedback
+                feedback.Show()
+                ' Send, and the texts of the message boxes met (Mono keeps a box's text in msgbox_text).
+                Dim send = Function() WithDialogs(Sub() feedback.CBTSend.PerformClick()).Select(Function(f) f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)).ToArray()
+                feedback.CheckBoxHD.Checked = True
+                feedback.TextBoxMSG.Text = "The screen went off too soon."
+                Assert.AreEqual({RM.GetString("FrmFeedback_NameError")}, send())
+                feedback.TextBoxNAME.Text = "Tester"
+                feedback.TextBoxMSG.Text = ""
+                Assert.AreEqual({RM.GetString("FrmFeedback_NameError")}, send())
+                Assert.IsEmpty(Directory.GetFiles(Path.Combine(maildir, "new")))
+
+                feedback.TextBoxMSG.Text = "The screen went off too soon."
+                Assert.AreEqual({RM.GetString("FrmFeedback_ThankYou")}, send())
+                Assert.IsFalse(feedback.Visible)
+            End Using
+            Dim mails As String() = Directory.GetFiles(Path.Combine(maildir, "new"))
+            Assert.AreEqual(1, mails.Length)
+            StringAssert.Contains("MESSAGE FROM: Tester" & vbLf & "The screen went off too soon." & vbLf & "--" & vbLf & WSCoreTests.LongProbe, File.ReadAllText(mails(0)).Replace(vbCr, ""))
+        Finally
+            server.Kill()
+            Directory.Delete(maildir, True)
+        End Try
+    End Sub
+
+    <Test>
     Public Sub Wastes_DrawsOneBarPerDay()
         ' Three recent days idle 10, 20 and 30 minutes: three bars of different heights.
         Sql("UPDATE CORTEX SET Conso = ?", 100)

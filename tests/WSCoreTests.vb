@@ -174,6 +174,9 @@ Public Class WSCoreTests
         Return port
     End Function
 
+    ' A probe of the usual size, its lines ended by LF as the probe makes them here.
+    Friend Shared ReadOnly LongProbe As String = "<Probe>" & String.Concat(Linq.Enumerable.Repeat(vbLf & "<Disk>this machine's disk, 500 GB</Disk>", 30)) & vbLf & "</Probe>"
+
     ' Starts a local SMTP server on a free port, keeping each mail in maildir/new, and points the
     ' active COMM_PARAM row at it.
     Friend Shared Function StartMailServer(ByVal maildir As String) As Process
@@ -198,9 +201,7 @@ Public Class WSCoreTests
     Public Sub MailReports_TransmetProbe_DeliversAndClearsSendProbe()
         ResetDatabase()
         Dim maildir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        ' A probe of the usual size, its lines ended by LF as the probe makes them here.
-        Dim probe As String = "<Probe>" & String.Concat(Linq.Enumerable.Repeat(vbLf & "<Disk>this machine's disk, 500 GB</Disk>", 30)) & vbLf & "</Probe>"
-        Sql("UPDATE CORTEX SET PROBE = ?, SendProbe = true", probe)
+        Sql("UPDATE CORTEX SET PROBE = ?, SendProbe = true", LongProbe)
 
         Dim server As Process = StartMailServer(maildir)
         Try
@@ -210,7 +211,7 @@ Public Class WSCoreTests
             Assert.AreEqual(1, mails.Length)
             Dim mail As String = File.ReadAllText(mails(0))
             StringAssert.Contains("Subject: PROBE*" & SystemFunctions.GetOrCreateGuid & "*", mail)
-            StringAssert.Contains(probe, mail.Replace(vbCr, ""))
+            StringAssert.Contains(LongProbe, mail.Replace(vbCr, ""))
             ' Nothing more to send.
             Assert.IsTrue(New Communication.To_Server.MailReports().Transmet_Probe)
         Finally
