@@ -19,16 +19,19 @@ Public Class UpdateTests
     Public Sub RemoveFolders()
         Directory.Delete(UpdateFolder, True)
         Directory.Delete(WorkFolder, True)
+        File.Delete(Path.Combine(DataFolder(), "WSData.mdb_NEW"))
     End Sub
 
-    ' Update.exe ends with 0 when it has restarted the program, and with 1 when the copy failed. It
-    ' runs beside processes that come and go, as on any desktop.
+    ' Update.exe ends with 0 when it has restarted the program, and with 1 when the copy failed (its
+    ' message answered with OK). It runs beside processes that come and go, as on any desktop.
     Private Function RunUpdate() As Integer
         Dim churn As Process = Process.Start(New ProcessStartInfo("bash", "-c ""while true; do sleep 0.02; done""") With {.UseShellExecute = False})
+        Dim answer As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ^OK$ mousemove --window %1 5 5 click 1") With {.UseShellExecute = False})
         Try
             Return RunProcess("mono", """" & Path.Combine(Root, "bin", "Update.exe") & """ """ & UpdateFolder & "|" & WorkFolder & """")
         Finally
             churn.Kill()
+            If Not answer.HasExited Then answer.Kill()
         End Try
     End Function
 
@@ -67,6 +70,49 @@ Public Class UpdateTests
         Assert.AreEqual(2, Sql("SELECT IDWSP FROM WSPROCESS WHERE PROCESSNAME = ?", "firefox"))
         Assert.AreEqual("1.0.1.0", Sql("SELECT Max(WSVERSIONINFO) FROM WSVERSION"))
         Assert.IsTrue(ProgramStarted())
+    End Sub
+
+    <Test>
+    Public Sub Update_KeepsTheOldDatabase_WhenATableCannotTakeItsRows()
+        ' The new database: MATRIX without its last minute, so the rows of the running copy do not fit.
+        Dim newDatabase As String = Path.Combine(UpdateFolder, "WSData.zip")
+        File.Copy(Path.Combine(DataFolder(), "WSData.mdb"), newDatabase)
+        Assert.AreEqual(0, RunProcess("sqlite3", """" & newDatabase & """ ""ALTER TABLE MATRIX DROP COLUMN M59; UPDATE WSVERSION SET WSVERSIONINFO = '1.0.1.0'"""))
+        Sql("INSERT INTO MATRIX (NDate, Aday, AHour, M0) VALUES (?, ?, ?, ?)", 20240105, 5, 13, 1)
+
+        Assert.AreEqual(1, RunUpdate())
+
+        Assert.AreEqual(1, Sql("SELECT M0 FROM MATRIX WHERE NDate = ? AND AHour = ?", 20240105, 13))
+        Assert.AreEqual("1.0.0.0", Sql("SELECT Max(WSVERSIONINFO) FROM WSVERSION"))
+    End Sub
+
+    <Test>
+    Public Sub Update_ReplacesAFile_WhoseOldBackupIsStillThere()
+        File.WriteAllText(Path.Combine(WorkFolder, "notes.txt"), "old")
+        File.WriteAllText(Path.Combine(WorkFolder, "notes.txt_BCK"), "older")
+        File.WriteAllText(Path.Combine(UpdateFolder, "notes.txt"), "new")
+
+        Assert.AreEqual(0, RunUpdate())
+
+        Assert.AreEqual("new", File.ReadAllText(Path.Combine(WorkFolder, "notes.txt")))
+        Assert.IsFalse(File.Exists(Path.Combine(WorkFolder, "notes.txt_BCK")))
+    End Sub
+
+    <Test>
+    Public Sub Update_EndsTheProgram_WhenItStaysAfterTheRequestToClose()
+        ' The running program: a process of its name that ignores the request, as one kept in the tray does.
+        Dim running As String = Path.Combine(WorkFolder, "ZennoTra Premium")
+        File.Copy("/bin/bash", running)
+        Dim program As Process = Process.Start(New ProcessStartInfo(running, "-c ""trap '' TERM; while true; do sleep 0.1; done""") With {.UseShellExecute = False})
+        Try
+            File.WriteAllText(Path.Combine(UpdateFolder, "notes.txt"), "new")
+
+            Assert.AreEqual(0, RunUpdate())
+
+            Assert.IsTrue(program.WaitForExit(5000))
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
     End Sub
 
     <Test>

@@ -45,11 +45,11 @@ Module ModuleUPDT
         fileEntries = Directory.GetFiles(UpdatePath)
         ' On initialise la progressbar
         InitProgress(fileEntries.Length)
+        Dim FichierDevrait As String
+        Dim FichierDest As String
         Try
             ' Pour chaque fichier contenu dans ce répertoire (fileEntries)
             For Each FichierOrigine As String In fileEntries
-                Dim FichierDevrait As String
-                Dim FichierDest As String
                 Dim nom As String
                 Dim fi As System.IO.FileInfo
                 Dim bckFile As String
@@ -91,14 +91,16 @@ Module ModuleUPDT
                     FichierDevrait = WSDataDirectory & "\" & nom
                     If System.IO.Path.GetExtension(FichierOrigine).ToUpper = ".MDB" Then
                         ' Si le fichier d'origine est une base de données access
-                        My.Computer.FileSystem.CopyFile(FichierOrigine, FichierDevrait & "_NEW")
+                        My.Computer.FileSystem.CopyFile(FichierOrigine, FichierDevrait & "_NEW", True)
                         UpdateDatabase(FichierDevrait & "_NEW")
+                        If My.Computer.FileSystem.FileExists(FichierDevrait & "_BCK") Then My.Computer.FileSystem.DeleteFile(FichierDevrait & "_BCK")
                         My.Computer.FileSystem.RenameFile(FichierDevrait, System.IO.Path.GetFileName(FichierDevrait) & "_BCK")
                         My.Computer.FileSystem.RenameFile(FichierDevrait & "_NEW", System.IO.Path.GetFileName(FichierDevrait))
                         My.Computer.FileSystem.DeleteFile(FichierDevrait & "_BCK")
                         My.Computer.FileSystem.DeleteFile(FichierOrigine)
                     Else
                         If My.Computer.FileSystem.FileExists(FichierDest) = True Then
+                            If My.Computer.FileSystem.FileExists(FichierDest & "_BCK") = True Then My.Computer.FileSystem.DeleteFile(FichierDest & "_BCK")
                             My.Computer.FileSystem.RenameFile(FichierDest, System.IO.Path.GetFileName(FichierDest) & "_BCK")
                         End If
                         My.Computer.FileSystem.CopyFile(FichierOrigine, FichierDest)
@@ -112,7 +114,15 @@ Module ModuleUPDT
                 End If
             Next
         Catch e As Exception
-            MessageBox.Show("English: To update your system, ZennoTra needs to be run in Administrator Mode." & vbCrLf & "Français: Afin de mettre votre application ZennoTra à jour, Veuillez la relancer en mode Administrateur.")
+            ' A file renamed to its backup and not replaced gets its backup back.
+            For Each Fichier As String In New String() {FichierDest, FichierDevrait, WSWorkDirectory & "\fr\ZennoTra Premium.resources.dll", WSWorkDirectory & "\en-GB\ZennoTra Premium.resources.dll"}
+                If Fichier <> "" AndAlso Not My.Computer.FileSystem.FileExists(Fichier) AndAlso My.Computer.FileSystem.FileExists(Fichier & "_BCK") Then My.Computer.FileSystem.RenameFile(Fichier & "_BCK", System.IO.Path.GetFileName(Fichier))
+            Next
+            If TypeOf e Is UnauthorizedAccessException Then
+                MessageBox.Show("English: To update your system, ZennoTra needs to be run in Administrator Mode." & vbCrLf & "Français: Afin de mettre votre application ZennoTra à jour, Veuillez la relancer en mode Administrateur.")
+            Else
+                MessageBox.Show("English: ZennoTra could not be updated: " & e.Message & vbCrLf & "Français: La mise à jour de ZennoTra a échoué : " & e.Message)
+            End If
             Return
         End Try
         Dim procp As ProcessStartInfo = New ProcessStartInfo(Path.Combine(WSWorkDirectory, "ZennoTra Premium.exe"))
@@ -127,6 +137,7 @@ Module ModuleUPDT
         Dim SQL As String
         Dim ds As DataTable
         Dim LaConnec As New OleDbConnection
+        Dim LaNouvelle As New OleDbConnection(Replace(ConnectST, WSDataDirectory & "\WSData.mdb;", LaBase & ";"))
 
         LaConnec.ConnectionString = ConnectST
         LaConnec.Open()
@@ -142,6 +153,15 @@ Module ModuleUPDT
                 Try
                     cmd.ExecuteNonQuery()
                 Catch e As Exception
+                    ' A table that the new database fills itself keeps its own rows, whose keys the user's
+                    ' rows collide with; a table left empty would lose them: the update stops before the
+                    ' old database is replaced.
+                    LaNouvelle.Open()
+                    Dim Compte As OleDbCommand = LaNouvelle.CreateCommand()
+                    Compte.CommandText = "SELECT Count(*) FROM [" & NomTable & "]"
+                    Dim Lignes As Integer = Compte.ExecuteScalar()
+                    LaNouvelle.Close()
+                    If Lignes = 0 Then LaConnec.Close() : Throw
                 End Try
                 cmd.Dispose()
             End If
@@ -181,6 +201,9 @@ Module ModuleUPDT
             Try
                 If UCase(ProcessList(i).ProcessName) = UCase(sExeName) Then
                     ProcessList(i).CloseMainWindow()
+                    ' A program that stays (a close only puts it in the tray) is ended; its files are free once it has exited.
+                    If Not ProcessList(i).WaitForExit(5000) Then ProcessList(i).Kill()
+                    ProcessList(i).WaitForExit()
                 End If
             Catch ex As InvalidOperationException
             End Try
