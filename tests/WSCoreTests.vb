@@ -259,6 +259,77 @@ Public Class WSCoreTests
     End Sub
 
     <Test>
+    Public Sub TEmail_ParsesMultipart_QuotedBoundary_PartAfterBarePart()
+        ' The first part has no headers of its own; the boundary is quoted and followed by another
+        ' parameter.
+        Dim text As String = String.Join(vbLf, {
+            "Subject: Orders",
+            "Content-Type: multipart/alternative; boundary=""XYZ""; charset=us-ascii",
+            "",
+            "--XYZ",
+            "",
+            "plain body",
+            "--XYZ",
+            "Content-Type: text/html",
+            "",
+            "<p>html body</p>",
+            "--XYZ--",
+            ""})
+        Dim mail As New Tools.Emails.TEmail(text)
+        Assert.IsTrue(mail.GotHTMLMessage)
+    End Sub
+
+    <Test>
+    Public Sub TEmail_ParsesSinglePart()
+        Dim mail As New Tools.Emails.TEmail(String.Join(vbLf, {"From: ann@example.com", "Content-Type: text/plain", "Subject: Hello", "", "Hi,", "-- ", "Ann", ""}))
+        Assert.AreEqual("Hello", mail.Subject)
+        StringAssert.Contains("Hi,", mail.GetTextEntity.Data)
+        StringAssert.Contains("Ann", mail.GetTextEntity.Data)
+        ' Content-Type as the last header, as GenerateHeaders writes it.
+        Assert.IsTrue(New Tools.Emails.TEmail(String.Join(vbLf, {"Subject: Hello", "Content-Type: text/plain", "", "Hi,", ""})).GotTextMessage)
+    End Sub
+
+    ' Sends one line through TComBase's own plain reads and returns the server's reply.
+    Private Class PlainSession
+        Inherits Tools.Emails.TComBase
+        Public Function Ask(ByVal port As Integer, ByVal line As String) As String
+            ServerAddress = "127.0.0.1"
+            ServerPort = port
+            ConnectToServer()
+            Ask = RawWrite(line & vbCrLf).ResultString
+            CloseConnection()
+        End Function
+    End Class
+
+    <Test>
+    Public Sub TComBase_PlainReply_IsTheServersText()
+        Dim maildir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim server As Process = StartMailServer(maildir)
+        Try
+            Assert.AreEqual("250 OK" & vbCrLf, New PlainSession().Ask(CInt(Sql("SELECT SMTPPORT FROM COMM_PARAM WHERE ACTIVE = true")), "NOOP"))
+        Finally
+            server.Kill()
+            server.WaitForExit()
+            If Directory.Exists(maildir) Then Directory.Delete(maildir, True)
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub WSComm_SendTextEmail_KeepsLinesStartingWithADot()
+        Dim maildir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim body As String = String.Join(vbLf, {"Steps:", ".", ".profile was changed", "then it hung"})
+        Dim server As Process = StartMailServer(maildir)
+        Try
+            Assert.IsTrue(New Tools.Emails.WSComm().sendTextEmail("feedback@mail.example", "User Feedback", body))
+            StringAssert.Contains(body, File.ReadAllText(Directory.GetFiles(Path.Combine(maildir, "new"))(0)).Replace(vbCr, ""))
+        Finally
+            server.Kill()
+            server.WaitForExit()
+            If Directory.Exists(maildir) Then Directory.Delete(maildir, True)
+        End Try
+    End Sub
+
+    <Test>
     Public Sub Think_CallRufus_PlansTheScreenOnAnIdleBeat()
         ResetDatabase()
         Protocol.FromApplication.ShutDownSteps = ""

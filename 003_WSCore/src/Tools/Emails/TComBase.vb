@@ -178,7 +178,7 @@ Public Class TComBase
     Protected Sub DeclareClientCommand(ByVal Mnemo As String, ByVal HappensAtStage As TComStatus, ByVal execute As TClientCommandDelegate)
         Dim newCommand As New TClientCommand
         newCommand.commandName = Mnemo
-        newCommand.commandStatus = TComStatus.Authorization
+        newCommand.commandStatus = HappensAtStage
         AddHandler newCommand.commandDelegate, execute
         ' Names may repeat; CallClientCommand uses only the first declared match.
         KnownClientCommands.Add(newCommand)
@@ -326,18 +326,22 @@ Public Class TComBase
         Dim CRLFCountActivated As Boolean = False
 
         BufferBuilder = New System.Text.StringBuilder(50001)
-        ' Each silent second ends the read, so an answer the server sends more than 1000 ms after
-        ' its previous byte is cut short and left for the next read.
+        ' A silent second ends the byte reads; one more read then adds what arrives within the next
+        ' second and ends the read, so a longer pause cuts the answer short and leaves the rest for
+        ' the next read.
         soutSSL.ReadTimeout = 1000
         Dim value As Byte = 0
         Try
             value = soutSSL.ReadByte
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
-            soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
-            Dim d = System.Text.Encoding.UTF8.GetDecoder()
-            Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, ByteBuffer.Length)) As Char
-            d.GetChars(ByteBuffer, 0, ByteBuffer.Length, WideBuffer, 0)
+            Try
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim d = System.Text.Encoding.UTF8.GetDecoder()
+                Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
+                BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
+            Catch ex1 As Exception
+            End Try
             GoTo EndSSLRead
         End Try
 
@@ -365,16 +369,16 @@ Repeat:
             BufferBuilder.Append(c)
         End If
         Try
-            ' A timeout, end of stream or any read failure lands in the Catch, which ends the read
-            ' with what BufferBuilder holds so far.
+            ' A timeout, end of stream or any read failure lands in the Catch, which adds what one
+            ' more read brings to BufferBuilder and ends the read.
             value = soutSSL.ReadByte
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
             Try
-                soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
                 Dim d = System.Text.Encoding.UTF8.GetDecoder()
-                Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, ByteBuffer.Length)) As Char
-                d.GetChars(ByteBuffer, 0, ByteBuffer.Length, WideBuffer, 0)
+                Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
+                BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
             Catch ex1 As Exception
             End Try
             GoTo EndSSLRead
@@ -417,8 +421,8 @@ EndSSLRead:
             End If
             'Read ByteData
 
-            sout.Read(DataFromStreamToBytes, 0, CInt(serverSocket.ReceiveBufferSize))
-            DataFromStream = System.Text.Encoding.ASCII.GetString(DataFromStreamToBytes)
+            MessageSize = sout.Read(DataFromStreamToBytes, 0, CInt(serverSocket.ReceiveBufferSize))
+            DataFromStream = System.Text.Encoding.ASCII.GetString(DataFromStreamToBytes, 0, MessageSize)
             BufferBuilder.Append(DataFromStream)
         Else 'reading with SSL
             Dim maxCHARS As Integer = 1024
@@ -444,7 +448,7 @@ EndSSLRead:
         DataFromStreamToBytes(0) = 0
         Dim everythingReadSoFar As Boolean = False
         Dim fif As Integer = DataFromStream.IndexOf(System.Text.Encoding.ASCII.GetString(DataFromStreamToBytes))
-        DataFromStream.Replace(0, "<ZERO>")
+        DataFromStream = DataFromStream.Replace(ChrW(0), "<ZERO>")
         Buffer += DataFromStream
         If Not DataFromStream.Equals("") Then
             ' The extra read happens at most once and only if the first one produced text.

@@ -145,9 +145,9 @@ Namespace Tools.Emails
                     If d.Contains("multipart") Then
                         _mainContentType = "multipart"
                         _multipart = True
-                        ' The +9 skips the nine characters of "boundary=". Everything after it, to
-                        ' the end of the value, becomes the boundary.
-                        _multipartBoundary = d.Substring(d.IndexOf("boundary=") + 9)
+                        ' The +9 skips the nine characters of "boundary=". The text after it, up to
+                        ' the next ";" and without quotes, becomes the boundary.
+                        _multipartBoundary = d.Substring(d.IndexOf("boundary=") + 9).Split(";"c)(0).Trim.Trim(""""c)
                     End If
                 Case "content-transfer-encoding"
 
@@ -164,15 +164,15 @@ Namespace Tools.Emails
             If _gotContentType Then
                 'must start with --, content-type etc, or be a blank line 
 
-                If str.StartsWith("--" & _multipartBoundary) Then
-                    ' Boundary lines toggle between opening a part and closing it. Closing one
-                    ' adds the part and starts a fresh entity.
+                If _multipart And str.StartsWith("--" & _multipartBoundary) Then
+                    ' The first boundary line opens a part. Each later one closes the open part,
+                    ' adds it and starts a fresh entity for the next part.
                     If InMultiPartLoop = False Then
                         InMultiPartLoop = True
                         dummyEntity = New TMimeEntity
                         Return
                     Else
-                        InMultiPartLoop = False
+                        InDataLoop = False
                         dummyEntity.InStone()
                         Entities.Add(dummyEntity)
                         dummyEntity = Nothing
@@ -189,7 +189,7 @@ Namespace Tools.Emails
                 End If
 
                 ' Contains also matches the closing "--boundary--" line.
-                If InDataLoop And str.Contains("--" & _multipartBoundary) Then
+                If InDataLoop And _multipart And str.Contains("--" & _multipartBoundary) Then
                     InDataLoop = False
                     dummyEntity.InStone()
                     Entities.Add(dummyEntity)
@@ -283,9 +283,13 @@ Namespace Tools.Emails
                             'try and characterise the errors here (2006)
                             'Had to stop tagging them as corrupt as ISP Emails were being blocked
 
+                            ' A Content-Type that is the last header is still pending here: it is
+                            ' read now, so that this blank line starts the body.
+                            If Not _gotContentType And segment2.ToString.ToLower.StartsWith("content-type:") Then ProcessLine(segment2.ToString)
                             If _multipart = False And _gotContentType Then
                                 ' First blank line of a single-part message: the body entity is
-                                ' created here with the type taken from the main Content-Type.
+                                ' created here with the type taken from the main Content-Type, and
+                                ' the last header, still pending, is read as a header field.
                                 PreDataLoop = True
                                 dummyEntity = New TMimeEntity
 
@@ -298,7 +302,7 @@ Namespace Tools.Emails
 
                                 InDataLoop = True
                                 InLine = False
-                                GoTo goToNext
+                                GoTo ProcessLine
                             End If
 
                             If _multipart And InMultiPartLoop And _gotContentType Then
@@ -393,8 +397,9 @@ goToNext:
             For Each e In Entities
                 headers.AppendLine("Content-Type: " & e.ContentType)
                 headers.AppendLine()
-                headers.Append(e.Data)
-                ' A line holding a single dot ends the message in SMTP DATA.
+                ' A body line that starts with a dot gets a second one, which the server takes off
+                ' again: only the line holding a single dot below ends the message in SMTP DATA.
+                headers.Append(System.Text.RegularExpressions.Regex.Replace(e.Data, "^\.", "..", System.Text.RegularExpressions.RegexOptions.Multiline))
                 headers.Append(vbNewLine & "." & vbNewLine)
             Next
             ' SMTP ends lines with CRLF: AppendLine and the body may end them with LF alone.
