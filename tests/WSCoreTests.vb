@@ -68,6 +68,35 @@ Public Class WSCoreTests
     End Sub
 
     <Test>
+    Public Sub Sense_FirstTick_MeasuresSincePrepare()
+        Dim cpu As New Senses.Hardware_Activity.CPULoad
+        Dim net As New Senses.Network_Traffic.NetworkTraffic
+        cpu.Prepare_LongSampling(1)
+        net.Prepare_LongSampling(1)
+        ' 200 ms of work on this core, and 60 KB through the loopback interface.
+        Dim busy As Stopwatch = Stopwatch.StartNew()
+        Do While busy.ElapsedMilliseconds < 200
+        Loop
+        Using udp As New UdpClient
+            udp.Send(New Byte(59999) {}, 60000, "127.0.0.1", 9)
+        End Using
+        cpu.Tick_Long()
+        net.Tick_Long()
+        Assert.Greater(CDbl(cpu.Tick_LongValue), 0.0)
+        Assert.Greater(CDbl(net.Tick_LongValue), 0.0)
+    End Sub
+
+    <Test>
+    Public Sub SenseController_OverlappingTicks_EndTheRunOnce()
+        Senses.SenseController.StartLongSampling()
+        ' Ticks from here overlap the timer's, as slow ticks do; 700 are more than the run's 600.
+        For i As Integer = 1 To 700
+            Senses.SenseController.Tick()
+        Next
+        Assert.IsTrue(Senses.SenseController.DoneSampling)
+    End Sub
+
+    <Test>
     Public Sub Rules_RefuseOnUserExit_AndOnSenseOverLimit()
         ResetDatabase()
         Protocol.FromApplication.UserExit = True

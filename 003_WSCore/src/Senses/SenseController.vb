@@ -19,6 +19,8 @@ Namespace Senses
         Private Shared _Running As Boolean
         Private Shared _DoneSampling As Boolean
         Private Shared _NbSenseCurrentlySampling As Integer
+        ' Held by Tick and Clean, so ticks that overlap run one after another.
+        Private Shared ReadOnly _tickLock As New Object
 
         Private Shared Sub createSenses()
             'Here we add sense object and name them in the _senses O_O
@@ -42,13 +44,15 @@ Namespace Senses
 
         Public Shared Sub Clean()
             'Put every to run state, just like after a new construction
-            _Running = False
-            ' With _Running cleared, the next StartLongSampling builds a new set of senses.
-            _senses = Nothing
-            _DoneSampling = False
-            _NbSenseCurrentlySampling = 0
-            If _tickTimer IsNot Nothing Then _tickTimer.Enabled = False
-            _tickTimer = Nothing
+            SyncLock _tickLock
+                _Running = False
+                ' With _Running cleared, the next StartLongSampling builds a new set of senses.
+                _senses = Nothing
+                _DoneSampling = False
+                _NbSenseCurrentlySampling = 0
+                If _tickTimer IsNot Nothing Then _tickTimer.Enabled = False
+                _tickTimer = Nothing
+            End SyncLock
         End Sub
 
         Public Shared Function StartLongSampling() As Boolean
@@ -128,27 +132,32 @@ Namespace Senses
             'Tick mean that a time factor pass as tried by a change in the elapse property of 
             'a time object
 
-            Dim i As Integer
-            For i = 1 To _senses.Count
-                Dim s As Sense = CType(_senses.Item(i), Sense)
-                If (s.HasLongSampling And s.IsLongSamplingRunning) Then
-                    'Has a long sampling
-                    'Should be a delegate... I know pointer when you see one o_O
-                    s.Tick_Long()
-                    If s.IsLongSamplingDone Then
-                        ' Each sense that reports done comes off the count. At zero the timer
-                        ' stops and DoneSampling turns True.
-                        _NbSenseCurrentlySampling = _NbSenseCurrentlySampling - 1
+            SyncLock _tickLock
+                ' A tick that was already on its way when the sampling ended or Clean ran, or that
+                ' comes before StartLongSampling has started the timer, does nothing.
+                If _tickTimer Is Nothing OrElse Not _tickTimer.Enabled Then Return
+                Dim i As Integer
+                For i = 1 To _senses.Count
+                    Dim s As Sense = CType(_senses.Item(i), Sense)
+                    If (s.HasLongSampling And s.IsLongSamplingRunning) Then
+                        'Has a long sampling
+                        'Should be a delegate... I know pointer when you see one o_O
+                        s.Tick_Long()
+                        If s.IsLongSamplingDone Then
+                            ' Each sense that reports done comes off the count. At zero the timer
+                            ' stops and DoneSampling turns True.
+                            _NbSenseCurrentlySampling = _NbSenseCurrentlySampling - 1
+                        End If
                     End If
-                End If
-            Next
+                Next
 
-            If _NbSenseCurrentlySampling <= 0 Then
-                _tickTimer.Enabled = False
-                Debug.Write("END OF TIMER")
-                _tickTimer = Nothing
-                Return
-            End If
+                If _NbSenseCurrentlySampling <= 0 Then
+                    _tickTimer.Enabled = False
+                    Debug.Write("END OF TIMER")
+                    _tickTimer = Nothing
+                    Return
+                End If
+            End SyncLock
         End Sub
 
     End Class

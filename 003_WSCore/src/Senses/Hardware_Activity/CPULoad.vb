@@ -16,7 +16,8 @@ Public Class CPULoad
     End Sub
     ''' <summary>
     ''' Resets the total and the count and opens a new counter, so each sampling run averages only
-    ''' its own ticks.
+    ''' its own ticks. The new counter is read once here, since a rate counter's first value is
+    ''' always 0, so the first tick measures from this call.
     ''' </summary>
     Public Overrides Sub Prepare_LongSampling(ByVal DoNTicks As Integer)
         MyBase.Prepare_LongSampling(DoNTicks)
@@ -24,6 +25,7 @@ Public Class CPULoad
         m_SamplingTotal = 0.0
 
         m_PerformanceCounter = New System.Diagnostics.PerformanceCounter("Processor", "% Processor Time", "_Total")
+        m_PerformanceCounter.NextValue()
         NumberofSamplingTaken = 0
 
     End Sub

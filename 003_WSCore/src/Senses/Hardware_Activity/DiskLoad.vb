@@ -16,8 +16,10 @@ Public Class DiskLoad
         MyBase._numberOfTicksDone = 0
         m_SamplingTotal = 0
 
-        ' Counts file read bytes per second for the whole system, not for one disk.
+        ' Counts file read bytes per second for the whole system, not for one disk. A new rate
+        ' counter's first value is always 0, so it is read here and not averaged in.
         m_PerformanceCounter = New System.Diagnostics.PerformanceCounter("System", "File Read Bytes/sec")
+        m_PerformanceCounter.NextValue()
         NumberofSamplingTaken = 0
 
     End Sub

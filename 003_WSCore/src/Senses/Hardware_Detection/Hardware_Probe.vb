@@ -188,8 +188,9 @@ Public Class Probe
             ' Filter out empty removable USB drives
             If disk IsNot Nothing Then
                 ' In VB, a string compared with <> Nothing is False when it is empty as well as
-                ' when it is Nothing, so such drives are kept.
-                If disk.MediaType <> Nothing AndAlso disk.InterfaceType.Contains("USB") AndAlso _
+                ' when it is Nothing, so drives without a media or interface type are kept.
+                If disk.MediaType <> Nothing AndAlso disk.InterfaceType <> Nothing AndAlso _
+                    disk.InterfaceType.Contains("USB") AndAlso _
                     (disk.MediaType.Contains("Removable media") Or disk.MediaType.Contains("Removable Media")) Then
                     ' Do nothing, this is an empty drive
                 Else

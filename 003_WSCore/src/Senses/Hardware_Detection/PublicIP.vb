@@ -26,13 +26,16 @@ Public Class PublicIP
             ' A network failure gives an empty string.
             TheIp = String.Empty
             Return TheIp
+        Finally
+            wc.Dispose()
         End Try
         Dim r As Regex = New Regex(myPattern)
         Dim m As Match = r.Match(MyGetHtml)
 
         Dim a As New IPAddress(0)
+        ' A match that is no address, such as 300.1.2.3, gives 0.0.0.0 as no match does.
         If m.Success Then
-            a = System.Net.IPAddress.Parse(m.Value)
+            If Not System.Net.IPAddress.TryParse(m.Value, a) Then a = New IPAddress(0)
         End If
         TheIp = a.ToString
         Return TheIp

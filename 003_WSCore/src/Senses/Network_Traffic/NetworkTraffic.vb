@@ -23,6 +23,15 @@ Public Class NetworkTraffic
 
             perfCounter_SentData = New PerformanceCounter("Network Interface", "Bytes Sent/sec", nicName)
             perfCounter_RecvData = New PerformanceCounter("Network Interface", "Bytes Received/sec", nicName)
+            ' A new rate counter's first value is always 0: it is read here, so the first sample
+            ' measures from now.
+            perfCounter_SentData.NextValue()
+            perfCounter_RecvData.NextValue()
+        End Sub
+
+        Public Sub Dispose()
+            perfCounter_SentData.Dispose()
+            perfCounter_RecvData.Dispose()
         End Sub
 
         Public ReadOnly Property InterfaceName() As String
@@ -43,8 +52,7 @@ Public Class NetworkTraffic
         Public ReadOnly Property SentCounter
             Get
                 ' Bytes per second divided by 1024 gives KB/s to three decimals, so 1536 B/s reads
-                ' as 1.5. The first NextValue on a new counter returns 0, so the first sample of
-                ' each run adds nothing but still counts as a sample.
+                ' as 1.5.
                 Return Math.Round((perfCounter_SentData.NextValue / 1024), 3)
             End Get
         End Property
@@ -113,8 +121,9 @@ Public Class NetworkTraffic
         _numberOfTicksDone = 0
 
         ' Interfaces are listed again on every preparation, so adapters added or removed since the
-        ' last run are picked up. The totals restart at zero.
+        ' last run are picked up; the last run's counters are released. The totals restart at zero.
         Dim netCat As New PerformanceCounterCategory("Network Interface")
+        If Nics IsNot Nothing Then Nics.ForEach(Sub(n) n.Dispose())
         Nics = New List(Of NetworkInterfaceSnoop)
         SamplingSentTotal = 0
         SamplingRecvTotal = 0
@@ -212,6 +221,7 @@ Public Class NetworkTraffic
         SamplingSentTotal = 0
         SamplingRecvTotal = 0
 
+        If SamplingTick IsNot Nothing Then SamplingTick.Dispose()
         SamplingTick = New Timers.Timer(100) 'Calculate 10 times per second
         AddHandler SamplingTick.Elapsed, AddressOf TimerTick
 
@@ -237,6 +247,7 @@ Public Class NetworkTraffic
             SamplingTick.Stop()
 
             RaiseEvent SamplingFinished(SamplingSentTotal, SamplingRecvTotal)
+            Return
         End If
 
         For Each nic As NetworkInterfaceSnoop In Nics
