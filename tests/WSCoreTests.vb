@@ -150,8 +150,9 @@ Public Class WSCoreTests
                 Assert.AreEqual(CInt(Adaptive("ADAPTIVE", 3, h, m)) + CInt(Adaptive("CORRECTION", 3, h, m)), CInt(Adaptive("ADAPTIVE_CORRIGEE", 3, h, m)))
             Next
         Next
-        ' Idle nights shorten the wait at the start of the hour.
+        ' Idle nights shorten the wait at the start of the hour, and as much late in the hour.
         Assert.Less(CInt(Adaptive("ADAPTIVE_CORRIGEE", 3, 0, 10)), 90)
+        Assert.AreEqual(CInt(Adaptive("ADAPTIVE_CORRIGEE", 3, 0, 10)), CInt(Adaptive("ADAPTIVE_CORRIGEE", 3, 0, 50)))
         Assert.AreEqual(-5, CInt(Adaptive("ADAPTIVE_CORRIGEE", 3, 4, 0)))
     End Sub
 
@@ -164,6 +165,28 @@ Public Class WSCoreTests
         Sql("UPDATE AI_PARAM SET CorrectionYear = ?", Now.Year - 1)
         Assert.IsFalse(New Problem_Solving.Statistiques().Stat_Based_Adaptive_Memory)
         Assert.AreEqual(1, CInt(Sql("SELECT CorrectionDay FROM AI_PARAM")))
+    End Sub
+
+    <Test>
+    Public Sub Computations_CorrectOnlyWhereMostDaysStayIdle45Minutes()
+        ResetDatabase()
+        Call New Memory.Adaptive_Values().TestAmemory()
+        Sql("UPDATE ADAPTIVE_VALUES SET ADAPTIVE = 20, ACCUITE = 1")
+        Sql("UPDATE AI_PARAM SET ComputeHour = 0, ComputeDay = 3")
+        ' Weekday 3, hours 0 to 4. Two weeks ago: idle until hour 4. Last week: active in hours 1 and 4.
+        For h As Integer = 0 To 4
+            InsertMatrixHour(DateConv.DATENum(Today.AddDays(-14)), 3, h, If(h = 4, 1, 0))
+        Next
+        For h As Integer = 0 To 4
+            InsertMatrixHour(DateConv.DATENum(Today.AddDays(-7)), 3, h, If(h = 1 Or h = 4, 1, 0))
+        Next
+
+        Assert.IsFalse(New Problem_Solving.Computations().Computation)
+        ' 0:10 stays idle 45 minutes on both days; 0:30 only two weeks ago, and last week weighs
+        ' more; 2:50 on both days, over into hour 3.
+        Assert.AreEqual(-20, CInt(Adaptive("CORRECTION", 3, 0, 10)))
+        Assert.AreEqual(0, CInt(Adaptive("CORRECTION", 3, 0, 30)))
+        Assert.AreEqual(-20, CInt(Adaptive("CORRECTION", 3, 2, 50)))
     End Sub
 
     Friend Shared Function FreePort() As Integer
@@ -228,6 +251,16 @@ Public Class WSCoreTests
         Sql("UPDATE CORTEX SET PROBE = ?, SendProbe = true", "<Probe/>")
         Assert.IsFalse(New Communication.To_Server.MailReports().Transmet_Probe)
         Assert.IsTrue(CBool(Sql("SELECT SendProbe FROM CORTEX")))
+    End Sub
+
+    <Test>
+    Public Sub MailReports_TransmetMatrix_NoServer_KeepsCursor()
+        ResetDatabase()
+        Sql("UPDATE COMM_PARAM SET SMTPADDRESS = '127.0.0.1', SMTPPORT = ?, SSL = false WHERE ACTIVE = true", FreePort())
+        Sql("UPDATE CORTEX SET LastComMatrix = 20240101")
+        InsertMatrixHour(20240102, 3, 10, 1)
+        Assert.IsFalse(New Communication.To_Server.MailReports().Transmet_Matrix(7, 20240101, 20240110))
+        Assert.AreEqual(20240101L, CLng(Sql("SELECT LastComMatrix FROM CORTEX")))
     End Sub
 
     <Test>

@@ -238,7 +238,7 @@ Public Class Think
 
                     If Protocol.FromApplication.Debugmode Then Debug.Write("THINK - DT Active: Communications started" & vbCrLf)
                     ' These give the oldest and newest NDATE, which bound the report windows.
-                    stringSQL = "SELECT First(MATRIX.NDATE) AS FirstOfNDATE, Last(MATRIX.NDATE) AS LastOfNDATE FROM MATRIX;"
+                    stringSQL = "SELECT Min(MATRIX.NDATE) AS FirstOfNDATE, Max(MATRIX.NDATE) AS LastOfNDATE FROM MATRIX;"
 
                     cnnClients.ConnectionString = Access.ConnectionString
                     cnnClients.Open()

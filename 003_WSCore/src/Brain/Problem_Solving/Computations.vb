@@ -284,7 +284,9 @@ Public Class Computations
                                     ' Past column M59 the walk goes on into the next MATRIX row.
                                     ' This advances the same reader as the outer While, so that
                                     ' row is not examined again as a start row. Running out of
-                                    ' rows drops the sample.
+                                    ' rows drops the sample. An idle run begun on the row left
+                                    ' behind keeps its start column, now counted from this row.
+                                    MresP -= 60
                                     If Reader_1.Read = False Then
                                         HalfMustPass = True
                                     End If
@@ -305,7 +307,7 @@ Public Class Computations
                                             ReservoirStarted = True
                                             'No cumul after available max value
                                             If Reservoir >= PnM_Dispo Then
-                                                Reservoir += CurrentAdaptive - l
+                                                Reservoir += CurrentAdaptive - (l - MnCounter)
                                                 Exit For
                                             End If
                                         Else
@@ -338,7 +340,8 @@ Public Class Computations
 
                             If ReservoirStarted = True Then
                                 ' After an idle run, the second pass restarts at that run's first
-                                ' column. Otherwise it continues from where the walk stopped.
+                                ' column, below 0 when the run began on a row the walk has left.
+                                ' Otherwise it continues from where the walk stopped.
                                 Mn2D = MresP
                             Else
                                 LiveP = l
@@ -368,10 +371,12 @@ Public Class Computations
 
                                         'Test DBNull, Mark it and pass to bypass the read if is null
                                         '**************************************************************
-                                        If IsDBNull(Reader_1.Item("M" & Mn2D)) = False Then
-                                            If CLng(Reader_1.Item("M" & Mn2D)) <= 0 Then
+                                        ' Columns below 0 lie on the row left behind, which the first
+                                        ' walk found idle. Reservoir counts the idle minutes so far.
+                                        If Mn2D < 0 OrElse IsDBNull(Reader_1.Item("M" & Mn2D)) = False Then
+                                            If Mn2D < 0 OrElse CLng(Reader_1.Item("M" & Mn2D)) <= 0 Then
                                                 RInstensity = 0
-                                                Reservoir = l2
+                                                Reservoir = l2 - LiveP + 1
                                             Else
                                                 RInstensity = l2
                                                 'Stop the test for dispo
@@ -446,19 +451,19 @@ Public Class Computations
 
                 For CompteurA = 0 To NtoL
                     ReDim Preserve ComputeArray2(CompteurA + CompteurB)
-                    ComputeArray2(CompteurA + CompteurB) = MresVPeriod(CompteurA)
+                    ComputeArray2(CompteurA + CompteurB) = LiveVPeriod(CompteurA)
                     If CompteurA < NtoL And CompteurA >= NtoL - 5 Then
                         CompteurB += 1
                         ReDim Preserve ComputeArray2(CompteurA + CompteurB)
-                        ComputeArray2(CompteurA + CompteurB) = MresVPeriod(CompteurA)
+                        ComputeArray2(CompteurA + CompteurB) = LiveVPeriod(CompteurA)
                     End If
                     If CompteurA = NtoL Then
                         CompteurB += 1
                         ReDim Preserve ComputeArray2(CompteurA + CompteurB)
-                        ComputeArray2(CompteurA + CompteurB) = MresVPeriod(CompteurA)
+                        ComputeArray2(CompteurA + CompteurB) = LiveVPeriod(CompteurA)
                         CompteurB += 1
                         ReDim Preserve ComputeArray2(CompteurA + CompteurB)
-                        ComputeArray2(CompteurA + CompteurB) = MresVPeriod(CompteurA)
+                        ComputeArray2(CompteurA + CompteurB) = LiveVPeriod(CompteurA)
                     End If
                 Next
 
@@ -477,7 +482,7 @@ Public Class Computations
                     ' Stops at the first pass where that share drops under MinPerfAccp, and
                     ' ComputeCounter keeps that pass number. If no pass drops, the For ends with
                     ' ComputeCounter equal to CurrentAdaptive.
-                    If CurrentAdaptBis / QResM < MinPerfAccp Then GoTo aMarkerC
+                    If CurrentAdaptBis / (QResM + 1) < MinPerfAccp Then GoTo aMarkerC
                 Next
 aMarkerC:
                 ' Correction is the number of minutes taken off ADAPTIVE. It lies between 0 and
@@ -492,7 +497,7 @@ aMarkerC:
                 ' least PnM_Dispo minutes. Otherwise the minute is written with a zero correction.
                 ' Either way, every minute of the block is rewritten and CHAOS_CORRECTION is set
                 ' to 0.
-                If CurrentAdaptBis / NtoL > MinPerfAccp Then
+                If CurrentAdaptBis / (CompleteArrayNumber + 1) > MinPerfAccp Then
                     ' CORRECTION is stored as a negative number, and ADAPTIVE_CORRIGEE is ADAPTIVE
                     ' minus Correction. For example, ADAPTIVE 20 with Correction 6 stores -6 and
                     ' 14.

@@ -47,35 +47,38 @@ Public Class Temperature
         ' Every CORTEX row is checked, and any enabled row can raise a flag. AlertTemp and
         ' SleepTemp are cast directly, so a null flag throws; only the degree columns are
         ' null-checked.
-        While oleDbReader.Read()
-            If CType(oleDbReader("AlertTemp"), Boolean) = True Then
-                If Not IsDBNull(oleDbReader("DegreeAlert")) Then
-                    alertTemp = CType(oleDbReader("DegreeAlert"), Integer)
-                    Dim i As Integer
-                    For i = 1 To allCPUDegree.Length - 1
-                        If allCPUDegree(i) > alertTemp Then
-                            result(0) = True
-                        End If
-                    Next
+        Try
+            While oleDbReader.Read()
+                If CType(oleDbReader("AlertTemp"), Boolean) = True Then
+                    If Not IsDBNull(oleDbReader("DegreeAlert")) Then
+                        alertTemp = CType(oleDbReader("DegreeAlert"), Integer)
+                        Dim i As Integer
+                        For i = 1 To allCPUDegree.Length - 1
+                            If allCPUDegree(i) > alertTemp Then
+                                result(0) = True
+                            End If
+                        Next
+                    End If
                 End If
-            End If
 
-            If CType(oleDbReader("SleepTemp"), Boolean) = True Then
-                If Not IsDBNull(oleDbReader("DegreeSleep")) Then
-                    sleepTemp = CType(oleDbReader("DegreeSleep"), Integer)
-                    Dim i As Integer
-                    For i = 1 To allCPUDegree.Length - 1
-                        If allCPUDegree(i) > sleepTemp Then
-                            result(1) = True
-                        End If
-                    Next
+                If CType(oleDbReader("SleepTemp"), Boolean) = True Then
+                    If Not IsDBNull(oleDbReader("DegreeSleep")) Then
+                        sleepTemp = CType(oleDbReader("DegreeSleep"), Integer)
+                        Dim i As Integer
+                        For i = 1 To allCPUDegree.Length - 1
+                            If allCPUDegree(i) > sleepTemp Then
+                                result(1) = True
+                            End If
+                        Next
+                    End If
                 End If
-            End If
-        End While
+            End While
 
-        oleDbReader.Close()
-        oleDbCmd.Dispose()
-        oleDbConn.Close()
+        Finally
+            oleDbReader.Close()
+            oleDbCmd.Dispose()
+            oleDbConn.Close()
+        End Try
 
         Return result
     End Function

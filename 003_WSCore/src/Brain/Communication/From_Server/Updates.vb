@@ -23,9 +23,12 @@ Public Class Updates
             cnnClients.Open()
             Dim cmdCortex As OleDbCommand = cnnClients.CreateCommand
             cmdCortex.CommandText = stringSQL
-            cmdCortex.ExecuteNonQuery()
-            cmdCortex.Dispose()
-            cnnClients.Close()
+            Try
+                cmdCortex.ExecuteNonQuery()
+            Finally
+                cmdCortex.Dispose()
+                cnnClients.Close()
+            End Try
 
             If SystemFunctions.IsConnectionAvailable Then
                 result = False

@@ -11,7 +11,8 @@ Public Class MailReports
     ''' <summary>
     ''' Sends MATRIX rows in the window (LastComMatrix, LastComMatrix + PeriodeMatrix days] once
     ''' that window ends on or before LastDateMAt. Example: with period 7 from day D, the window
-    ''' goes out once data reaches D+7. Returns True when nothing is due.
+    ''' goes out once data reaches D+7. The cursor moves past an empty window, or after a
+    ''' successful send. Returns True when nothing is due.
     ''' </summary>
     Public Function Transmet_Matrix(ByVal PeriodeMatrix As Byte, ByVal LastComMatrix As Long, ByVal LastDateMAt As Long) As Boolean
 
@@ -36,17 +37,20 @@ Public Class MailReports
 
             End If
 
-            ' The cursor advances even for an empty window or an unsuccessful send, so each call
-            ' moves one period on.
+            ' An unsuccessful send keeps the cursor, so the same window goes out on a later call.
+            If stringData <> "" And Not MailSuccess Then Return False
             SQlstring = "UPDATE CORTEX SET CORTEX.LastComMatrix = " & NewLastComMatrix
 
             cnnClients.ConnectionString = Access.ConnectionString
             cnnClients.Open()
             Dim cmdclients As OleDbCommand = cnnClients.CreateCommand
             cmdclients.CommandText = SQlstring
-            cmdclients.ExecuteNonQuery()
-            cmdclients.Dispose()
-            cnnClients.Close()
+            Try
+                cmdclients.ExecuteNonQuery()
+            Finally
+                cmdclients.Dispose()
+                cnnClients.Close()
+            End Try
             Return False
         Else
             Return True
@@ -79,9 +83,12 @@ Public Class MailReports
                 cnnClients.Open()
                 Dim cmdclients As OleDbCommand = cnnClients.CreateCommand
                 cmdclients.CommandText = SQlstring
-                cmdclients.ExecuteNonQuery()
-                cmdclients.Dispose()
-                cnnClients.Close()
+                Try
+                    cmdclients.ExecuteNonQuery()
+                Finally
+                    cmdclients.Dispose()
+                    cnnClients.Close()
+                End Try
             End If
 
             Return False
@@ -118,9 +125,12 @@ Public Class MailReports
                 cnnClients.Open()
                 Dim cmdclients As OleDbCommand = cnnClients.CreateCommand
                 cmdclients.CommandText = SQlstring
-                cmdclients.ExecuteNonQuery()
-                cmdclients.Dispose()
-                cnnClients.Close()
+                Try
+                    cmdclients.ExecuteNonQuery()
+                Finally
+                    cmdclients.Dispose()
+                    cnnClients.Close()
+                End Try
             End If
             Return False
         Else
@@ -154,9 +164,12 @@ Public Class MailReports
                 cnnClients.Open()
                 Dim cmdclients As OleDbCommand = cnnClients.CreateCommand
                 cmdclients.CommandText = SQlstring
-                cmdclients.ExecuteNonQuery()
-                cmdclients.Dispose()
-                cnnClients.Close()
+                Try
+                    cmdclients.ExecuteNonQuery()
+                Finally
+                    cmdclients.Dispose()
+                    cnnClients.Close()
+                End Try
 
             End If
 
