@@ -164,6 +164,37 @@ Public Class ProgramTests
     End Sub
 
     <Test>
+    Public Sub Facts_ScreenOffRuns_EachSavesItsOwnMinutes_ByDayAndNight()
+        ' 100 W, a 60 W screen; day price 1, night (hours 22 to 6) 0.1. The screen went off at
+        ' 6:30 on day 1 and the computer stayed idle until 8:00; on day 2 from 10:00 to 11:00.
+        Sql("UPDATE CORTEX SET Conso = ?, ConsoEcran = ?, EnergyCostEnabled = ?, DayPrice = ?, NightPrice = ?, SwitchDayToNight = ?, SwitchNightToDay = ?", 100, 60, True, 1, 0.1, 22, 6)
+        InsertHour("MATRIX", 20240101, 6, 0)
+        InsertHour("MATRIX", 20240101, 7, 0)
+        InsertHour("MATRIX", 20240101, 8, 1)
+        InsertHour("MATRIX", 20240102, 10, 0)
+        InsertHour("MATRIX", 20240102, 11, 1)
+        Sql("INSERT INTO SDHISTORY (NDATE, Aday, AHour, AMinute, ScreenShutDown) VALUES (?, ?, ?, ?, ?)", 20240101, 1, 6, 30, True)
+        Sql("INSERT INTO SDHISTORY (NDATE, Aday, AHour, AMinute, ScreenShutDown) VALUES (?, ?, ?, ?, ?)", 20240102, 2, 10, 0, True)
+
+        ' On for 5 hours, one by night: 0.1 kWh x 0.1 + 0.4 kWh x 1. Screen off 150 minutes, 30
+        ' by night: 0.15 kWh saved, worth 0.12 x 1 + 0.03 x 0.1.
+        Dim facts As String() = Calcul_Facts_Premium(0)
+        Assert.AreEqual("0.150 kWh", Lines(facts(4)).Last())
+        Assert.AreEqual({"0.410 ", "0.12 "}, Lines(facts(7)).Take(2).ToArray())
+        Assert.AreEqual(0.15, CDbl(Sql("SELECT NewSaving FROM CORTEX")), 0.000001)
+    End Sub
+
+    <Test>
+    Public Sub Facts_NoWattsStored_ReportsAndStoresNoSaving()
+        Sql("UPDATE CORTEX SET NewSaving = ?", 1.5)
+        InsertHour("MATRIX", 20240101, 10, 1)
+        InsertHour("MATRIX", 20240102, 10, 0)
+        Dim facts As String() = Calcul_Facts_Premium(0)
+        Assert.AreEqual("0.000 kWh", Lines(facts(4)).Last())
+        Assert.AreEqual(0.0, CDbl(Sql("SELECT NewSaving FROM CORTEX")))
+    End Sub
+
+    <Test>
     Public Sub Policy_AddThroughQuestion_ThenRemove()
         Sql("INSERT INTO WSPROCESS (PROCESSNAME) VALUES (?)", "notepad")
         Dim id As Long = CLng(Sql("SELECT IDWSP FROM WSPROCESS WHERE PROCESSNAME = ?", "notepad"))

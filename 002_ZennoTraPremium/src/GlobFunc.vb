@@ -337,6 +337,7 @@ Module GlobFunc
             ' is built from zeros.
             If PayCost = 0 Then
                 NewWaste = 0
+                MyConnection3.Open()
             Else
 
                 sql = "SELECT * FROM APP_POLICY;"
@@ -431,11 +432,10 @@ Module GlobFunc
                                             ParaModoff = ParaModoff + 1
 
                                             ' A minute is "night" when its hour lies between
-                                            ' ThresholdNight and ThresholdDay inclusive, so 0 and
-                                            ' 6 give hours 0 to 6. If ThresholdNight is larger
-                                            ' than ThresholdDay no hour matches and everything is
-                                            ' priced as day.
-                                            If CLng(MyReader3.Item("MATRIX.AHour")) >= ThresholdNight And CLng(MyReader3.Item("MATRIX.AHour")) <= ThresholdDay Then
+                                            ' ThresholdNight and ThresholdDay inclusive, counted
+                                            ' round the clock: 0 and 6 give hours 0 to 6, 22 and
+                                            ' 6 give hours 22 to 6.
+                                            If (CLng(MyReader3.Item("MATRIX.AHour")) + 24 - ThresholdNight) Mod 24 <= (ThresholdDay + 24 - ThresholdNight) Mod 24 Then
                                                 PNSaving = PNSaving + 1
                                             End If
                                         End If
@@ -443,7 +443,7 @@ Module GlobFunc
                                         CHKCumulLogModoff = True
                                     Else
                                         ParaModoff = ParaModoff + 1
-                                        If CLng(MyReader3.Item("MATRIX.AHour")) >= ThresholdNight And CLng(MyReader3.Item("MATRIX.AHour")) <= ThresholdDay Then
+                                        If (CLng(MyReader3.Item("MATRIX.AHour")) + 24 - ThresholdNight) Mod 24 <= (ThresholdDay + 24 - ThresholdNight) Mod 24 Then
                                             PNSaving = PNSaving + 1
                                         End If
                                     End If
@@ -452,7 +452,7 @@ Module GlobFunc
                                 ElseIf CLng(MyReader3.Item("MATRIX.M" & i)) = 1 Then
 
                                     NumOn = NumOn + 1
-                                    If CLng(MyReader3.Item("MATRIX.AHour")) >= ThresholdNight And CLng(MyReader3.Item("MATRIX.AHour")) <= ThresholdDay Then
+                                    If (CLng(MyReader3.Item("MATRIX.AHour")) + 24 - ThresholdNight) Mod 24 <= (ThresholdDay + 24 - ThresholdNight) Mod 24 Then
                                         ParaModon = ParaModon + 1
                                     End If
                                 End If
@@ -543,6 +543,10 @@ Module GlobFunc
                 If MyReader3.HasRows Then
 
                     While MyReader3.Read()
+                        ' Each record counts its own run, from none of its minutes yet.
+                        FLAG = False
+                        NumDimActive = 0
+                        NumDimInactive = 0
 
                         'RECUP SI ON EST AU REALDIM
                         If MyReader3.Item("ScreenShutDown") Then
@@ -575,13 +579,13 @@ Module GlobFunc
                                     Minutedebut = CInt(MyReader3.Item("AMinute"))
                                     Do
                                         MinuteTotal = Minutedebut
-                                        ' Past minute 59 the column index wraps to 0 and the
-                                        ' sleep-history reader moves to its next record. When none
-                                        ' is left, FLAG ends the Do loop and Exit While ends the
-                                        ' MATRIX scan.
+                                        ' Past minute 59 the run goes on at minute 0 of the next
+                                        ' MATRIX row, the next hour. When none is left, FLAG ends
+                                        ' the Do loop and Exit While ends the MATRIX scan.
                                         If MinuteTotal > 59 Then
                                             MinuteTotal = 0
-                                            If Not MyReader3.Read() Then
+                                            Minutedebut = 0
+                                            If Not MyReader30.Read() Then
                                                 FLAG = True
                                                 Exit While
                                             End If
@@ -598,7 +602,7 @@ Module GlobFunc
                                                 If CInt(MyReader30.Item("M" & MinuteTotal)) = ScreenShutDown Then
 
 
-                                                    If CLng(MyReader30.Item("AHour")) >= ThresholdNight And CLng(MyReader3.Item("AHour")) <= ThresholdDay Then
+                                                    If (CLng(MyReader30.Item("AHour")) + 24 - ThresholdNight) Mod 24 <= (ThresholdDay + 24 - ThresholdNight) Mod 24 Then
                                                         NumDimInactive = NumDimInactive + 1
                                                     Else
                                                         NumDimActive = NumDimActive + 1
@@ -747,8 +751,9 @@ Module GlobFunc
                 'Premium
                 SumHmes = NumSleepMin
                 ' hr is the covered span in days: 20160 minutes give 14. With 2.8 kWh used that is
-                ' 0.2 kWh a day, and 73 kWh projected over 365 days.
-                hr = NumSleepMin / 1440.0
+                ' 0.2 kWh a day, and 73 kWh projected over 365 days. With PayCost 0 no minute is
+                ' read; one minute then stands for the span, and the zeros project as zeros.
+                hr = Math.Max(NumSleepMin, 1) / 1440.0
 
                 Avghrlog = NWTH / hr
 
@@ -1623,10 +1628,10 @@ Module GlobFunc
         Dim tempo2 As String = Mid$(PowPro, NumO + Len("Turn off monitor (AC)      "), 14)
         NumO = InStr(tempo2, "After")
         If NumO <> 0 Then
-            ' Takes the three characters after "After ": "After 20 Minutes" gives "20 ", and CInt
-            ' gives 20. If "After" is not within the 14 characters after the label, the setting is
-            ' 0.
-            GlobVar.PMMonitorAC = CInt(Mid$(tempo2, NumO + 6, 3))
+            ' Takes the three characters after "After " and reads the number they start with:
+            ' "After 20 Minutes" gives "20 " and 20, "After 5 Minutes" gives "5 M" and 5. If "After"
+            ' is not within the 14 characters after the label, the setting is 0.
+            GlobVar.PMMonitorAC = CInt(Val(Mid$(tempo2, NumO + 6, 3)))
         Else
             GlobVar.PMMonitorAC = 0
         End If
@@ -1636,7 +1641,7 @@ Module GlobFunc
         tempo2 = Mid$(PowPro, NumO + Len("System standby (AC)        "), 14)
         NumO = InStr(tempo2, "After")
         If NumO <> 0 Then
-            GlobVar.PMStandbyAC = CInt(Mid$(tempo2, NumO + 6, 3))
+            GlobVar.PMStandbyAC = CInt(Val(Mid$(tempo2, NumO + 6, 3)))
         Else
             GlobVar.PMStandbyAC = 0
         End If
@@ -1646,7 +1651,7 @@ Module GlobFunc
         tempo2 = Mid$(PowPro, NumO + Len("System hibernates (AC)     "), 14)
         NumO = InStr(tempo2, "After")
         If NumO <> 0 Then
-            GlobVar.PMHibernateAC = CInt(Mid$(tempo2, NumO + 6, 3))
+            GlobVar.PMHibernateAC = CInt(Val(Mid$(tempo2, NumO + 6, 3)))
         Else
             GlobVar.PMHibernateAC = 0
         End If
@@ -1656,7 +1661,7 @@ Module GlobFunc
         tempo2 = Mid$(PowPro, NumO + Len("Turn off hard disks (AC)   "), 14)
         NumO = InStr(tempo2, "After")
         If NumO <> 0 Then
-            GlobVar.PMHDAC = CInt(Mid$(tempo2, NumO + 6, 3))
+            GlobVar.PMHDAC = CInt(Val(Mid$(tempo2, NumO + 6, 3)))
         Else
             GlobVar.PMHDAC = 0
         End If
