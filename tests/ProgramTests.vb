@@ -244,28 +244,20 @@ Public Class ProgramTests
 
     <Test>
     Public Sub Wastes_DrawsOneBarPerDay()
-        ' Three recent days idle 10, 20 and 30 minutes: three bars of different heights.
+        ' Three recent days idle 10, 20 and 30 minutes: three bars, each of its own day's height.
         Sql("UPDATE CORTEX SET Conso = ?", 100)
         For d As Integer = 1 To 3
             InsertHour("MATRIX", DateConv.DATENum(Today.AddDays(d - 4)), 10, 0, d * 10)
         Next
+        Dim openFiles As Integer = DatabaseHandles()
         Using wastes As New FrmWastes
             wastes.Show()
-            Dim img As Bitmap = CType(wastes.PictureBox1.Image, Bitmap)
-            Assert.IsNotNull(img)
-            ' A bar is a run of columns whose red part keeps one height.
-            Dim bars As Integer = 0, last As Integer = 0
-            For x As Integer = 0 To img.Width - 1
-                Dim h As Integer = 0
-                For y As Integer = 0 To img.Height - 1
-                    Dim c As Color = img.GetPixel(x, y)
-                    If c.R > 150 AndAlso c.G < 80 AndAlso c.B < 80 Then h += 1
-                Next
-                If h > 0 AndAlso Math.Abs(h - last) > 3 Then bars += 1
-                last = h
-            Next
-            Assert.AreEqual(3, bars)
+            Dim bars As List(Of Integer) = BarHeights(wastes.PictureBox1.Image)
+            Assert.AreEqual(3, bars.Count)
+            Assert.AreEqual(3.0, bars(2) / bars(0), 0.1)
         End Using
+        ' The chart leaves no connection open.
+        Assert.LessOrEqual(DatabaseHandles(), openFiles)
     End Sub
 
     <Test>
@@ -354,6 +346,45 @@ Public Class ProgramTests
         probe.Init()
         Assert.AreEqual(probe.Processors.Length & " 4 True 2 1 0", Row("PBWIZARD", "NProcessors", "RB", "CHK1", "ND1", "NDHD", "NDGC"))
         Assert.AreEqual("190 160 True 0.15 0.08 22 6", Row("CORTEX", "Conso", "ConsoEcran", "EnergyCostEnabled", "DayPrice", "NightPrice", "SwitchDayToNight", "SwitchNightToDay"))
+    End Sub
+
+    ' The heights of the red bars of a chart, left to right: a bar is a run of columns whose red
+    ' part keeps one height.
+    Private Shared Function BarHeights(ByVal chart As Image) As List(Of Integer)
+        Dim img As Bitmap = CType(chart, Bitmap)
+        Dim bars As New List(Of Integer), last As Integer = 0
+        For x As Integer = 0 To img.Width - 1
+            Dim h As Integer = 0
+            For y As Integer = 0 To img.Height - 1
+                Dim c As Color = img.GetPixel(x, y)
+                If c.R > 150 AndAlso c.G < 80 AndAlso c.B < 80 Then h += 1
+            Next
+            If h > 0 AndAlso Math.Abs(h - last) > 3 Then bars.Add(h)
+            last = h
+        Next
+        Return bars
+    End Function
+
+    ' How many open files of this process are the database's.
+    Private Shared Function DatabaseHandles() As Integer
+        Dim ls As Process = Process.Start(New ProcessStartInfo("bash", "-c ""ls -l /proc/" & Process.GetCurrentProcess.Id & "/fd | grep -c WSData.mdb""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return CInt(ls.StandardOutput.ReadToEnd())
+    End Function
+
+    <Test>
+    Public Sub Wastes_MonthChangedWhileDrawing_ChartsTheNewRange()
+        ' Idle 10 minutes seventy days ago and 20 minutes ten days ago: two months show one bar,
+        ' three months two.
+        Sql("UPDATE CORTEX SET Conso = ?", 100)
+        InsertHour("MATRIX", DateConv.DATENum(Today.AddDays(-70)), 10, 0, 10)
+        InsertHour("MATRIX", DateConv.DATENum(Today.AddDays(-10)), 10, 0, 20)
+        Using wastes As New FrmWastes
+            wastes.Show()
+            ' Three months are picked while the chart for two is being drawn.
+            wastes.BeginInvoke(Sub() wastes.CBNBMonth.SelectedIndex = 2)
+            wastes.CBNBMonth.SelectedIndex = 1
+            Assert.AreEqual(2, BarHeights(wastes.PictureBox1.Image).Count)
+        End Using
     End Sub
 
     <Test>
