@@ -348,6 +348,27 @@ Public Class ProgramTests
         Assert.AreEqual("190 160 True 0.15 0.08 22 6", Row("CORTEX", "Conso", "ConsoEcran", "EnergyCostEnabled", "DayPrice", "NightPrice", "SwitchDayToNight", "SwitchNightToDay"))
     End Sub
 
+    <Test>
+    Public Sub Wizard_FillsThePagesFromTheProbe()
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Using wizard As New FrmWizard
+            Dim fill = Sub(probe As Senses.Hardware_Detection.Probe)
+                           GetType(FrmWizard).GetMethod("ProbeV2", flags).Invoke(wizard, {probe.ToXML})
+                           GetType(FrmWizard).GetMethod("Fill_Controls", flags).Invoke(wizard, Nothing)
+                       End Sub
+            ' One single-core processor, a BIOS without a release date: the default computer type.
+            fill(New Senses.Hardware_Detection.Probe With {
+                 .Processors = {New Senses.Hardware_Detection.Processor With {.Name = "cpu", .NumberOfCores = 1}},
+                 .Bios = {New Senses.Hardware_Detection.BiosDetail With {.ReleaseDate = ""}}})
+            Assert.IsTrue(wizard.RB1.Checked)
+            ' Two monitors, 1920 and 1440 pixels wide: one of each size.
+            fill(New Senses.Hardware_Detection.Probe With {.Monitors = {
+                 New Senses.Hardware_Detection.Monitor With {.Availability = 3, .ScreenWidth = 1920},
+                 New Senses.Hardware_Detection.Monitor With {.Availability = 3, .ScreenWidth = 1440}}})
+            Assert.AreEqual({1D, 1D}, {wizard.ND6.Value, wizard.ND5.Value})
+        End Using
+    End Sub
+
     ' The heights of the red bars of a chart, left to right: a bar is a run of columns whose red
     ' part keeps one height.
     Private Shared Function BarHeights(ByVal chart As Image) As List(Of Integer)

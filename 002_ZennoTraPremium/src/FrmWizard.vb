@@ -535,6 +535,7 @@ Public Class FrmWizard
         End If
         OleDbReader.Close()
         OleDbCmd.Dispose()
+        OleDbConn.Close()
 
         Calc_Energy()
     End Sub
@@ -782,7 +783,7 @@ Public Class FrmWizard
             RB3.Checked = True
         ElseIf IsDualcore Or NVideoControllers > 1 Then
             RB2.Checked = True
-        ElseIf ReleaseDate <> "" AndAlso CInt(ReleaseDate) > 2000 And CInt(ReleaseDate) < 2011 Then
+        ElseIf ReleaseDate <> "" AndAlso CInt(ReleaseDate) > 2000 AndAlso CInt(ReleaseDate) < 2011 Then
             If CInt(ReleaseDate) <= 2005 Then
                 RB0.Checked = True
             Else
@@ -822,22 +823,18 @@ Public Class FrmWizard
         End If
         MBI = -1
         If NMonitors > 1 Then
-            ' Every monitor except the widest is placed in a width bracket and adds to that
-            ' bracket's count.
+            ' Every monitor except the widest is placed in the same width brackets and adds to
+            ' that bracket's count: ticking an unticked box already makes it 1.
             For i = 0 To NMonitors - 1
                 If i <> CPTMonitors Then
                     If PBMonitors(i) >= 1680 Then
-                        CHK6.Checked = True
-                        ND6.Value += 1
-                    ElseIf PBMonitors(i) >= 1280 Then
-                        CHK5.Checked = True
-                        ND5.Value += 1
-                    ElseIf PBMonitors(i) >= 1024 Then
-                        CHK4.Checked = True
-                        ND4.Value += 1
+                        If CHK6.Checked Then ND6.Value += 1 Else CHK6.Checked = True
+                    ElseIf PBMonitors(i) > 1280 Then
+                        If CHK5.Checked Then ND5.Value += 1 Else CHK5.Checked = True
+                    ElseIf PBMonitors(i) > 1024 Then
+                        If CHK4.Checked Then ND4.Value += 1 Else CHK4.Checked = True
                     Else
-                        CHK3.Checked = True
-                        ND3.Value += 1
+                        If CHK3.Checked Then ND3.Value += 1 Else CHK3.Checked = True
                     End If
                 End If
             Next
