@@ -79,4 +79,15 @@ Public Class UpdateCheckTests
         Assert.AreEqual(0, Requests("/.*escape.txt"))
         Assert.IsFalse(File.Exists(Path.Combine(DataFolder(), "escape.txt")))
     End Sub
+
+    <Test>
+    Public Sub MissingUpdater_IsDownloadedAndPutInPlace()
+        File.Move(Path.Combine(WorkFolder, "Update.exe"), Path.Combine(Served, "Update.exe"))
+        Manifest("Update.exe")
+        StartProgram()
+
+        Assert.IsTrue(WaitFor(Function() Not IsDBNull(Sql("SELECT PROBE FROM CORTEX"))), "the start did not go on")
+        Assert.AreEqual(1, Requests("/Update.exe"))
+        Assert.IsTrue(File.Exists(Path.Combine(WorkFolder, "Update.exe")))
+    End Sub
 End Class

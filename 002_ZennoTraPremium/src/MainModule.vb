@@ -174,10 +174,12 @@ Module MainModule
                 End If
 
             End While
+            ' With no row the loop above closes nothing.
+            If Not MyConnectionString Is Nothing Then MyConnectionString.Close()
 
         Catch ex As Exception
 
-
+            If Not MyConnectionString Is Nothing Then MyConnectionString.Close()
             DbVersion = "N/A"
             Return False
 
@@ -420,6 +422,7 @@ Module MainModule
                 GlobFunc.GestionErr("UpdateRufus Reading Manifest", ex)
                 Exit Sub
             End Try
+            UpdateNeeded = False
             If My.Computer.FileSystem.FileExists(MyServerPath) = False And currentUpdate.ToUpper <> "WSDATA.ZIP" Then
                 UpdateNeeded = True
             ElseIf NextVersion <> "" Then
@@ -428,7 +431,7 @@ Module MainModule
                     If DbVersion = "NOVERSIONTABLE" Then
                         UpdateNeeded = True
                     Else
-                        If DbVersion < NextVersion Then
+                        If GetVersion(DbVersion) < GetVersion(NextVersion) Then
                             UpdateNeeded = True
                         Else
                             UpdateNeeded = False
@@ -460,7 +463,7 @@ Module MainModule
                 Try
 
                     If MyServerPath.Contains("Update.exe") Then
-                        My.Computer.FileSystem.DeleteFile(MyServerPath)
+                        If My.Computer.FileSystem.FileExists(MyServerPath) Then My.Computer.FileSystem.DeleteFile(MyServerPath)
                         My.Computer.FileSystem.CopyFile(MyServerFile, MyServerPath)
                         My.Computer.FileSystem.DeleteFile(MyServerFile)
                     End If
@@ -513,7 +516,7 @@ Module MainModule
 
         Catch ex As Exception
             GlobFunc.GestionErr("GetVersion", ex)
-            myVersion = "1.0.0.0"
+            myVersion = String.Format("{0:00000}{1:00000}{2:00000}{3:00000}", 1, 0, 0, 0)
         End Try
         Return myVersion
     End Function
@@ -560,10 +563,11 @@ Module MainModule
                 End While
 
             End If
+            myAccessReader.Close()
             MyAccessCommand.Dispose()
             MyConnectionString.Close()
         Catch ex As Exception
-
+            MyConnectionString.Close()
         End Try
         Return Aversion
 
