@@ -57,71 +57,76 @@ Public Class FrmGActivity
         cn = New OleDbConnection
         Cursor = Cursors.WaitCursor
         cn.ConnectionString = WSCore.Brain.Memory.Access.ConnectionString
-        For ah As Integer = 0 To 23
-            ' The connection is opened and closed once per hour row, 24 times per refresh.
-            cn.Open()
-            acm = cn.CreateCommand
+        ' A query that fails still closes the connection and gives the cursor back.
+        Try
+            For ah As Integer = 0 To 23
+                ' The connection is opened and closed once per hour row, 24 times per refresh.
+                cn.Open()
+                acm = cn.CreateCommand
 
-            ' ADAY is 1-based: the first CBDay item (index 0) queries ADAY = 1.
-            ASQL = "SELECT * FROM AVGMATRIX11 WHERE ADAY = " & (CBDay.SelectedIndex + 1) & " and AHour = " & ah
-            acm.CommandText = ASQL
-            Ard = acm.ExecuteReader
-            If Ard.HasRows Then
-                ' If an hour has several rows, each row repaints all 60 cells, so the last row
-                ' read wins.
-                Do While Ard.Read = True
+                ' ADAY is 1-based: the first CBDay item (index 0) queries ADAY = 1.
+                ASQL = "SELECT * FROM AVGMATRIX11 WHERE ADAY = " & (CBDay.SelectedIndex + 1) & " and AHour = " & ah
+                acm.CommandText = ASQL
+                Ard = acm.ExecuteReader
+                If Ard.HasRows Then
+                    ' If an hour has several rows, each row repaints all 60 cells, so the last row
+                    ' read wins.
+                    Do While Ard.Read = True
 
-                    For i As Integer = 0 To 59
-                        If Not IsDBNull(Ard.Item("M" & i)) Then
-                            ' Thresholds: Red at or below -0.75, Orange below -0.5, Yellow below
-                            ' 0, YellowGreen below 0.25, LightGreen otherwise. For example, -0.6
-                            ' is Orange and 0.25 is LightGreen.
-                            If (CDbl((Ard.Item("M" & i))) > -0.75) Then
-                                If (CDbl((Ard.Item("M" & i))) < -0.5) Then
-                                    Coloretto = Color.Orange
-                                Else
-                                    If (CDbl((Ard.Item("M" & i))) < 0.0) Then
-                                        Coloretto = Color.Yellow
+                        For i As Integer = 0 To 59
+                            If Not IsDBNull(Ard.Item("M" & i)) Then
+                                ' Thresholds: Red at or below -0.75, Orange below -0.5, Yellow below
+                                ' 0, YellowGreen below 0.25, LightGreen otherwise. For example, -0.6
+                                ' is Orange and 0.25 is LightGreen.
+                                If (CDbl((Ard.Item("M" & i))) > -0.75) Then
+                                    If (CDbl((Ard.Item("M" & i))) < -0.5) Then
+                                        Coloretto = Color.Orange
                                     Else
-                                        If (CDbl((Ard.Item("M" & i))) < 0.25) Then
-                                            Coloretto = Color.YellowGreen
+                                        If (CDbl((Ard.Item("M" & i))) < 0.0) Then
+                                            Coloretto = Color.Yellow
                                         Else
-                                            Coloretto = Color.LightGreen
-                                        End If
+                                            If (CDbl((Ard.Item("M" & i))) < 0.25) Then
+                                                Coloretto = Color.YellowGreen
+                                            Else
+                                                Coloretto = Color.LightGreen
+                                            End If
 
+                                        End If
                                     End If
+
+                                Else
+                                    Coloretto = Color.Red
                                 End If
 
                             Else
+
+                                ' A null minute value is coloured the same as a very low one.
                                 Coloretto = Color.Red
+
                             End If
+                            DataGridView1.Rows(ah).Cells(i).Style.BackColor = Coloretto
+                        Next
+                    Loop
 
-                        Else
+                Else
+                    ' With no row for this hour, the whole hour row is shown red.
+                    For i As Integer = 0 To 59
 
-                            ' A null minute value is coloured the same as a very low one.
-                            Coloretto = Color.Red
-
-                        End If
+                        Coloretto = Color.Red
                         DataGridView1.Rows(ah).Cells(i).Style.BackColor = Coloretto
+
                     Next
-                Loop
-
-            Else
-                ' With no row for this hour, the whole hour row is shown red.
-                For i As Integer = 0 To 59
-
-                    Coloretto = Color.Red
-                    DataGridView1.Rows(ah).Cells(i).Style.BackColor = Coloretto
-
-                Next
-            End If
-            Ard.Close()
-            acm.Dispose()
+                End If
+                Ard.Close()
+                acm.Dispose()
+                cn.Close()
+            Next
+            ' Clearing the selection stops a highlighted cell from hiding its colour.
+            DataGridView1.ClearSelection()
+        Finally
             cn.Close()
-        Next
-        ' Clearing the selection stops a highlighted cell from hiding its colour.
-        DataGridView1.ClearSelection()
-        Cursor = Cursors.Default
+            Cursor = Cursors.Default
+        End Try
     End Sub
 
   
