@@ -154,13 +154,12 @@ Public Class ProgramTests
         Assert.AreEqual("0.050 ", Lines(facts(7))(0))
         Assert.AreEqual(0.2, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
 
-        ' Program 7 may idle 30 minutes: of its hour, the minutes past the limit are waste (29:
-        ' the first minute of a run is judged before the run's count starts).
+        ' Program 7 may idle 30 minutes: of its hour, the 30 minutes past the limit are waste.
         Sql("INSERT INTO APP_POLICY (IDWSP, Processname, TimeEx) VALUES (?, ?, ?)", 7, "prog", 30)
         facts = Calcul_Facts_Premium(0)
-        Assert.AreEqual({"3H ", "2H 29mn", "1H ", "1H 29mn"}, Lines(facts(4)).Take(4).ToArray())
+        Assert.AreEqual({"3H ", "2H 30mn", "1H ", "1H 30mn"}, Lines(facts(4)).Take(4).ToArray())
         Assert.AreEqual("0.040 ", Lines(facts(7))(0))
-        Assert.AreEqual(0.1 * 89 / 60, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
+        Assert.AreEqual(0.1 * 90 / 60, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
     End Sub
 
     <Test>

@@ -396,6 +396,14 @@ Module GlobFunc
                                     ' an app id goes through that app's policy first.
                                     If Not IsDBNull(MyReader3.Item("APP_LOG.M" & i)) Then
 
+                                        ' The run counter resets only when a different app id
+                                        ' shows up in an idle minute. Active and empty minutes
+                                        ' leave it as it is. It resets before the minute is judged.
+                                        If RefID <> CLng(MyReader3.Item("APP_LOG.M" & i)) Then
+                                            ParaCUm_Day = 0
+                                            RefID = CLng(MyReader3.Item("APP_LOG.M" & i))
+                                        End If
+
                                         'Si la connu dans le log 
                                         For Each MyColCumul In ColCumulDay
                                             ' Duration 0 exempts the app, so its idle minutes are
@@ -419,14 +427,6 @@ Module GlobFunc
 
                                             End If
                                         Next
-
-                                        ' The run counter resets only when a different app id
-                                        ' shows up in an idle minute. Active and empty minutes
-                                        ' leave it as it is.
-                                        If RefID <> CLng(MyReader3.Item("APP_LOG.M" & i)) Then
-                                            ParaCUm_Day = 0
-                                            RefID = CLng(MyReader3.Item("APP_LOG.M" & i))
-                                        End If
 
                                         If CHKCumulLogModoff Then
                                             ParaModoff = ParaModoff + 1
