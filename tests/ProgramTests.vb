@@ -153,6 +153,8 @@ Public Class ProgramTests
         Assert.AreEqual({"3H ", "3H ", "1H ", "2H ", "0H ", "", "0.300 kWh", "0.000 kWh"}, Lines(facts(4)))
         Assert.AreEqual("0.050 ", Lines(facts(7))(0))
         Assert.AreEqual(0.2, CDbl(Sql("SELECT NewWaste FROM CORTEX")), 0.000001)
+        ' The most active day and the most wasteful one each show their whole hour.
+        Assert.AreEqual(3, facts(1).Split({"(1H )"}, StringSplitOptions.None).Length)
 
         ' Program 7 may idle 30 minutes: of its hour, the 30 minutes past the limit are waste.
         Sql("INSERT INTO APP_POLICY (IDWSP, Processname, TimeEx) VALUES (?, ?, ?)", 7, "prog", 30)
@@ -376,6 +378,8 @@ Public Class ProgramTests
         probe.Init()
         Assert.AreEqual(probe.Processors.Length & " 4 True 2 1 0", Row("PBWIZARD", "NProcessors", "RB", "CHK1", "ND1", "NDHD", "NDGC"))
         Assert.AreEqual("190 160 True 0.15 0.08 22 6", Row("CORTEX", "Conso", "ConsoEcran", "EnergyCostEnabled", "DayPrice", "NightPrice", "SwitchDayToNight", "SwitchNightToDay"))
+        ' The next start finds the hardware the wizard saved, with or without a release date.
+        Assert.AreEqual(0, WithDialogs(AddressOf check_probe).Count)
     End Sub
 
     <Test>

@@ -388,6 +388,36 @@ Module GlobFunc
                         ' counts as active and 0 as on but idle. Any other value, including the -1
                         ' gap filler or null, only adds to the total span.
                         For i = 0 To 59
+                            ' Day totals come from running sums. The difference between the
+                            ' current totals and those saved at the last date change (CHK1, CHK2)
+                            ' is the previous day's idle and active time. NewRef starts at 0, so
+                            ' the first row always triggers this. Ties keep the earlier day
+                            ' because the test is strictly greater.
+                            If NewRef <> CLng(MyReader3.Item("MATRIX.Ndate")) Then
+                                'NEW DAY
+                                SumNwaste = ParaModoff - CHK1
+                                SumNactive = NumOn - CHK2
+
+                                'CHK Activity
+                                If SumNactive > NRegD Then
+                                    NRegD = SumNactive
+                                    GlobD = NewRef
+                                End If
+
+                                'CHK Waste
+                                If SumNwaste > MNumminB Then
+                                    MNumminB = SumNwaste
+                                    GlobT = NewRef
+                                End If
+
+                                CHK1 = ParaModoff
+                                CHK2 = NumOn
+                                SumNactive = 0
+                                SumNwaste = 0
+                                NewRef = CLng(MyReader3.Item("MATRIX.NDate"))
+                            End If
+
+
                             If Not IsDBNull(MyReader3.Item("MATRIX.M" & i)) Then
 
                                 If CLng(MyReader3.Item("MATRIX.M" & i)) = 0 Then
@@ -457,36 +487,6 @@ Module GlobFunc
                                     End If
                                 End If
                             End If
-
-                            ' Day totals come from running sums. The difference between the
-                            ' current totals and those saved at the last date change (CHK1, CHK2)
-                            ' is the previous day's idle and active time. NewRef starts at 0, so
-                            ' the first row always triggers this. Ties keep the earlier day
-                            ' because the test is strictly greater.
-                            If NewRef <> CLng(MyReader3.Item("MATRIX.Ndate")) Then
-                                'NEW DAY
-                                SumNwaste = ParaModoff - CHK1
-                                SumNactive = NumOn - CHK2
-
-                                'CHK Activity
-                                If SumNactive > NRegD Then
-                                    NRegD = SumNactive
-                                    GlobD = NewRef
-                                End If
-
-                                'CHK Waste
-                                If SumNwaste > MNumminB Then
-                                    MNumminB = SumNwaste
-                                    GlobT = NewRef
-                                End If
-
-                                CHK1 = ParaModoff
-                                CHK2 = NumOn
-                                SumNactive = 0
-                                SumNwaste = 0
-                                NewRef = CLng(MyReader3.Item("MATRIX.NDate"))
-                            End If
-
 
                             ' Every minute of every returned row is counted here, null or not, so
                             ' NumSleepMin is the whole span covered. The "sleeping or off" figure
@@ -1460,6 +1460,8 @@ Module GlobFunc
             End If
 
         Next
+        ' No release date is stored by the wizard as 2009.
+        If RelDate = "" Then RelDate = "2009"
 
         sql = "SELECT * FROM PBWIZARD"
         MyConnection1.ConnectionString = Access.ConnectionString
