@@ -1767,6 +1767,7 @@ Module GlobFunc
 
         MyReader3.Close()
         MyCommand3.Dispose()
+        MyConnection3.Close()
 
         If MyGuid = "" Then
             'FIRST RUN
@@ -2050,7 +2051,7 @@ Module GlobFunc
                 End Try
 
                 ProcessName = SafeSQL(Left(myProcess(Num).ProcessName, 50))
-                ProcessPathLog = ""
+                ProcessPathLog = SafeSQL(ProcessPath)
 
 
                 sql = "INSERT INTO WSPROCESS( PROCESSNAME,PROCESSPATH,FIRSTDETECTED)" & " VALUES ('" & ProcessName _

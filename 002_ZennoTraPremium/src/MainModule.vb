@@ -40,17 +40,20 @@ Module MainModule
         StringSQL = "Select * from AI_PARAM"
         MyConnectionString.ConnectionString = Brain.Memory.Access.ConnectionString
         MyConnectionString.Open()
-        MyCommand = MyConnectionString.CreateCommand
-        MyCommand.CommandText = StringSQL
-        Dim Myreader1 As OleDbDataReader = MyCommand.ExecuteReader()
-        If Myreader1.HasRows() Then
-            While Myreader1.Read()
-                AllowHibernate = Myreader1.Item("Allow_Hybernate")
-            End While
-        End If
-        Myreader1.Close()
-        MyCommand.Dispose()
-        MyConnectionString.Close()
+        Try
+            MyCommand = MyConnectionString.CreateCommand
+            MyCommand.CommandText = StringSQL
+            Dim Myreader1 As OleDbDataReader = MyCommand.ExecuteReader()
+            If Myreader1.HasRows() Then
+                While Myreader1.Read()
+                    AllowHibernate = Myreader1.Item("Allow_Hybernate")
+                End While
+            End If
+            Myreader1.Close()
+            MyCommand.Dispose()
+        Finally
+            MyConnectionString.Close()
+        End Try
 
         myStandBy = New FrmStandBy
         If AllowHibernate Then
