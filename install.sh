@@ -8,6 +8,6 @@ data="${XDG_CONFIG_HOME:-$HOME/.config}/ZennoTra"
 mkdir -p "$data"
 if [ ! -f "$data/WSData.mdb" ]; then
   rm -f "$data/WSData.mdb-wal" "$data/WSData.mdb-shm"   # the journal of a database since removed
-  sqlite3 "$data/WSData.mdb" < 002_ZennoTraPremium/src/WSData.sql
+  sqlite3 "$data/WSData.mdb" < ZennoTraPremium/WSData.sql
 fi
 mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"

@@ -85,7 +85,7 @@ Public Class FormLayoutTests
 
     ' Names of the window's members that its own code (the .vb beside the designer) mentions.
     Private Shared Function UsedNames(ByVal t As Type) As HashSet(Of String)
-        Dim code As String = File.ReadAllText(Path.Combine(TestData.Root, "002_ZennoTraPremium", "src", t.Name & ".vb"))
+        Dim code As String = File.ReadAllText(Path.Combine(TestData.Root, "ZennoTraPremium", t.Name & ".vb"))
         Dim names As New HashSet(Of String)
         For Each m As Match In Regex.Matches(Regex.Replace(code, "'.*", ""), "\b[A-Za-z_]\w*\b")
             names.Add(m.Value)

@@ -7,7 +7,7 @@ Public Class ResourceTests
 
     <Test>
     Public Sub EveryKeyAskedOfRMHasAText()
-        Dim src As String = Path.Combine(TestData.Root, "002_ZennoTraPremium", "src")
+        Dim src As String = Path.Combine(TestData.Root, "ZennoTraPremium")
 
         ' Keys passed to RM.GetString in the forms and modules, and to ResourceManager.GetString in WSResource.vb.
         Dim asked As New SortedSet(Of String)
