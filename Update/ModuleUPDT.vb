@@ -52,16 +52,16 @@ Module ModuleUPDT
             For Each FichierOrigine As String In fileEntries
                 Dim nom As String
                 Dim fi As System.IO.FileInfo
-                Dim bckFile As String
+                Dim mdbFile As String
 
                 nom = System.IO.Path.GetFileName(FichierOrigine)
                 ' Test and see if the FileOrigine is a .zip file (by checking it's extension) 
                 If System.IO.Path.GetExtension(FichierOrigine).ToUpper = ".ZIP" Then
                     ' If yes, modify the extension to the original format
                     fi = New FileInfo(FichierOrigine)
-                    bckFile = fi.DirectoryName & "\" & System.IO.Path.GetFileNameWithoutExtension(FichierOrigine) & ".mdb"
-                    My.Computer.FileSystem.RenameFile(FichierOrigine, System.IO.Path.GetFileName(bckFile))
-                    FichierOrigine = bckFile
+                    mdbFile = fi.DirectoryName & "\" & System.IO.Path.GetFileNameWithoutExtension(FichierOrigine) & ".mdb"
+                    My.Computer.FileSystem.RenameFile(FichierOrigine, System.IO.Path.GetFileName(mdbFile))
+                    FichierOrigine = mdbFile
                     nom = System.IO.Path.GetFileName(FichierOrigine)
                 End If
 
