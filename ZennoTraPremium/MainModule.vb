@@ -93,8 +93,7 @@ Module MainModule
         myCommand.ExecuteNonQuery()
         myCommand.Dispose()
         MyConnectionString.Close()
-        ' WM_SYSCOMMAND, SC_MONITORPOWER
-        PostMessage(GetForegroundWindow(), &H112, &HF170, 2)
+        PostMessage(GetForegroundWindow(), WM_SYSCOMMAND, SC_MONITORPOWER, 2)
 
     End Sub
     <STAThread()> _
