@@ -27,7 +27,7 @@ Public Class FrmPolicy
                 Lstview.Items.Add(TItem)
 
             Catch ex As Exception
-                MsgBox(Processes(idxA).ProcessName.ToString & " " & ex.Message)
+                MsgBox(Processes(idxA).ProcessName & " " & ex.Message)
             End Try
 
         Next

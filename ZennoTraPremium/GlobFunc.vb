@@ -981,7 +981,7 @@ Module GlobFunc
         Dim LastHour As Long
         Dim NbDayDiff As Long
         Dim DateDebM As Long = 0
-        LastDate = CLng(0.0)
+        LastDate = 0
 
         Dim UpdateAvgM As Boolean = True
 
@@ -2180,12 +2180,12 @@ Module GlobFunc
         End If
 
         If CHKINPOOL = True Then
-            sql = "UPDATE MATRIX SET M" & NumMn & " = " & CInt(IsActif) & " WHERE Ndate = " & DateLongNT & " and ADAY = " & NumWEekDay & " and AHOUR=" & NumHr
+            sql = "UPDATE MATRIX SET M" & NumMn & " = " & IsActif & " WHERE Ndate = " & DateLongNT & " and ADAY = " & NumWEekDay & " and AHOUR=" & NumHr
         Else
             ' A new row gets only this minute. The other 59 stay null until Wake_up_Process sets
             ' them to -1.
             sql = "INSERT INTO MATRIX( NDate, Aday, AHour, M" & NumMn & ")"
-            sql = sql & " VALUES (" & DateLongNT & "," & NumWEekDay & ", " & NumHr & ", " & CInt(IsActif) & ")"
+            sql = sql & " VALUES (" & DateLongNT & "," & NumWEekDay & ", " & NumHr & ", " & IsActif & ")"
         End If
 
         MyCommand = MyConnection1.CreateCommand
