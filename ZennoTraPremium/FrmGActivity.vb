@@ -10,16 +10,16 @@ Public Class FrmGActivity
     End Sub
    
     Private Sub FrmGActivity_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ColCollection As System.Windows.Forms.DataGridViewButtonColumn
+        Dim Column As System.Windows.Forms.DataGridViewButtonColumn
         'Add Columns
         For i As Integer = 0 To 59
-            ColCollection = New System.Windows.Forms.DataGridViewButtonColumn
-            ColCollection.FlatStyle = FlatStyle.Flat
-            ColCollection.Name = "C" & i
-            ColCollection.Width() = 12
+            Column = New System.Windows.Forms.DataGridViewButtonColumn
+            Column.FlatStyle = FlatStyle.Flat
+            Column.Name = "C" & i
+            Column.Width() = 12
             ' On the column, not its cell template, as in FrmDactivity (Mono shares a template's style).
-            ColCollection.DefaultCellStyle.BackColor() = Color.Red
-            Me.DataGridView1.Columns.Add(ColCollection)
+            Column.DefaultCellStyle.BackColor() = Color.Red
+            Me.DataGridView1.Columns.Add(Column)
         Next
         'Add the hour rows
         DataGridView1.Rows.Add(24)
