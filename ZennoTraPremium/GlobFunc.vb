@@ -912,7 +912,7 @@ Module GlobFunc
 
             End If 'End of lantern
 
-            ' With no sleep history, slot 8 stays empty. Setting it to "0" keeps the UPDATE at 813
+            ' With no sleep history, slot 8 stays empty. Setting it to "0" keeps the UPDATE below
             ' well formed.
             If Stringresult(8) = "" Then
                 Stringresult(8) = "0"
