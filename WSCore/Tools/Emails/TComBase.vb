@@ -336,7 +336,7 @@ Public Class TComBase
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
             Try
-                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, serverSocket.ReceiveBufferSize)
                 Dim d = System.Text.Encoding.UTF8.GetDecoder()
                 Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
                 BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
@@ -375,7 +375,7 @@ Repeat:
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
             Try
-                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, serverSocket.ReceiveBufferSize)
                 Dim d = System.Text.Encoding.UTF8.GetDecoder()
                 Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
                 BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
@@ -421,7 +421,7 @@ EndSSLRead:
             End If
             'Read ByteData
 
-            MessageSize = sout.Read(DataFromStreamToBytes, 0, CInt(serverSocket.ReceiveBufferSize))
+            MessageSize = sout.Read(DataFromStreamToBytes, 0, serverSocket.ReceiveBufferSize)
             DataFromStream = System.Text.Encoding.ASCII.GetString(DataFromStreamToBytes, 0, MessageSize)
             BufferBuilder.Append(DataFromStream)
         Else 'reading with SSL
