@@ -345,8 +345,7 @@ Public Class Probe
     Private Function helper_getval(ByRef mo As ManagementObject, ByVal Prop As String) As String
 
         Try
-            Dim x As Object = mo.GetPropertyValue(Prop)
-            Return x
+            Return mo.GetPropertyValue(Prop)
         Catch ex As Exception
             Return "N/A"
         End Try

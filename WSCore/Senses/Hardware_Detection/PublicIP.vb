@@ -8,7 +8,6 @@ Public Class PublicIP
     Inherits Sense
 
     Public Shared Function GetPublicIpAddress() As String
-        Dim TheIp As String
         Dim fullUrl As String = "http://whatismyip.com/tools/ip-whois-lookup.asp"
         ' Matches four dot-separated groups of one to three digits. Only the first match in the
         ' page is used.
@@ -24,8 +23,7 @@ Public Class PublicIP
 
         Catch err As WebException
             ' A network failure gives an empty string.
-            TheIp = String.Empty
-            Return TheIp
+            Return String.Empty
         Finally
             wc.Dispose()
         End Try
@@ -37,8 +35,7 @@ Public Class PublicIP
         If m.Success Then
             If Not System.Net.IPAddress.TryParse(m.Value, a) Then a = New IPAddress(0)
         End If
-        TheIp = a.ToString
-        Return TheIp
+        Return a.ToString
 
     End Function
     Public Overrides Function Tick_InstantValue() As Object

@@ -164,8 +164,7 @@ Public Class NetworkTraffic
         Debug.Write("Total Rcv: " & TotalReceived & " in " & NumberOfSampling & " measures" & ControlChars.NewLine)
         ' Both operands become Double, so with no samples this gives NaN rather than an exception.
         ' Only received traffic is reported; the sent total is kept for TotalSent only.
-        Dim avgReceived As Double = TotalReceived / NumberOfSampling
-        Return avgReceived
+        Return TotalReceived / NumberOfSampling
     End Function
 
     Public Overrides Sub StopSampling()

@@ -253,8 +253,7 @@ Public Class TComBase
         Else
             lowLevelRead()
         End If
-        Dim MyRawCommand As New TClientCommand(Data, TComStatus.All, BufferBuilder.ToString)
-        Return MyRawCommand
+        Return New TClientCommand(Data, TComStatus.All, BufferBuilder.ToString)
     End Function
 
     ''' <summary>
