@@ -253,8 +253,7 @@ Public Class TComBase
         Else
             lowLevelRead()
         End If
-        Dim MyRawCommand As New TClientCommand(Data, TComStatus.All, BufferBuilder.ToString)
-        Return MyRawCommand
+        Return New TClientCommand(Data, TComStatus.All, BufferBuilder.ToString)
     End Function
 
     ''' <summary>
@@ -336,7 +335,7 @@ Public Class TComBase
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
             Try
-                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, serverSocket.ReceiveBufferSize)
                 Dim d = System.Text.Encoding.UTF8.GetDecoder()
                 Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
                 BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
@@ -375,7 +374,7 @@ Repeat:
         Catch ex As Exception
             Dim ByteBuffer = New Byte(serverSocket.ReceiveBufferSize) {}
             Try
-                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, CInt(serverSocket.ReceiveBufferSize))
+                Dim n As Integer = soutSSL.Read(ByteBuffer, 0, serverSocket.ReceiveBufferSize)
                 Dim d = System.Text.Encoding.UTF8.GetDecoder()
                 Dim WideBuffer(d.GetCharCount(ByteBuffer, 0, n)) As Char
                 BufferBuilder.Append(WideBuffer, 0, d.GetChars(ByteBuffer, 0, n, WideBuffer, 0))
@@ -421,7 +420,7 @@ EndSSLRead:
             End If
             'Read ByteData
 
-            MessageSize = sout.Read(DataFromStreamToBytes, 0, CInt(serverSocket.ReceiveBufferSize))
+            MessageSize = sout.Read(DataFromStreamToBytes, 0, serverSocket.ReceiveBufferSize)
             DataFromStream = System.Text.Encoding.ASCII.GetString(DataFromStreamToBytes, 0, MessageSize)
             BufferBuilder.Append(DataFromStream)
         Else 'reading with SSL
